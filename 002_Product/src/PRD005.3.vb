@@ -1,0 +1,4 @@
+Partial Public Class PRD005
+    Inherits Controller.Task
+
+End Class
