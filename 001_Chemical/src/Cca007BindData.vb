@@ -1,0 +1,3 @@
+Public Class Cca007BindData
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Prd010BindData
+
+End Class

@@ -1,0 +1,3 @@
+Public Class CommonVar
+
+End Class

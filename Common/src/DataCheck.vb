@@ -1,0 +1,3 @@
+Public Class DataCheck
+
+End Class

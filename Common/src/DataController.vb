@@ -1,0 +1,6 @@
+Public Class DataController
+    Public Enum TargetTable
+        Committed
+        Temporary
+    End Enum
+End Class

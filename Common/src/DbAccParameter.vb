@@ -1,0 +1,3 @@
+Public Class DbAccParameter
+
+End Class

@@ -1,0 +1,3 @@
+Public Class DbAccess
+
+End Class

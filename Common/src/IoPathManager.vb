@@ -1,0 +1,3 @@
+Public Class IoPathManager
+
+End Class

@@ -1,0 +1,3 @@
+Public Class LanguageData
+
+End Class

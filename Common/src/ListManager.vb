@@ -1,0 +1,3 @@
+Public Class ListManager
+
+End Class

@@ -1,0 +1,3 @@
+Public Class LogOutPut
+
+End Class

@@ -1,0 +1,3 @@
+Public Class MessageManager
+
+End Class

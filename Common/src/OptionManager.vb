@@ -1,0 +1,3 @@
+Public Class OptionManager
+
+End Class

@@ -1,0 +1,3 @@
+Public Class TemporaryManager
+
+End Class

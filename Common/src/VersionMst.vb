@@ -1,0 +1,3 @@
+Public Class VersionMst
+
+End Class

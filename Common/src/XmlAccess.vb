@@ -1,0 +1,4 @@
+Public Class XmlAccess
+    Public Class SystemConfigXmlData
+    End Class
+End Class

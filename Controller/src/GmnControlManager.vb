@@ -1,0 +1,3 @@
+Public Class GmnControlManager
+
+End Class

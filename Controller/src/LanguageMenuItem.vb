@@ -1,0 +1,3 @@
+Public Class LanguageMenuItem
+
+End Class

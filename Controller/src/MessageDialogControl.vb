@@ -1,0 +1,3 @@
+Public Class MessageDialogControl
+
+End Class

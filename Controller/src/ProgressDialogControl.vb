@@ -1,0 +1,3 @@
+Public Class ProgressDialogControl
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ScreenParameter
+
+End Class

@@ -1,0 +1,3 @@
+Public Class GhsManager
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BstDksiInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BstGhsInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BstInfo
+
+End Class

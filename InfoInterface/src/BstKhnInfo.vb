@@ -1,0 +1,3 @@
+Public Class BstKhnInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BstKnkyoInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BstThzInfo
+
+End Class

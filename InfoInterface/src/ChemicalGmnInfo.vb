@@ -1,0 +1,3 @@
+Public Class ChemicalGmnInfo
+
+End Class

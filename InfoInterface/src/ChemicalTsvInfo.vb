@@ -1,0 +1,3 @@
+Public Class ChemicalTsvInfo
+
+End Class

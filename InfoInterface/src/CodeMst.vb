@@ -1,0 +1,3 @@
+Public Class CodeMst
+
+End Class

@@ -1,0 +1,3 @@
+Public Class GhsKbnMst
+
+End Class

@@ -1,0 +1,3 @@
+Public Class GmnNameMst
+
+End Class

@@ -1,0 +1,3 @@
+Public Class GmnSihnInfo
+
+End Class

@@ -1,0 +1,4 @@
+Public Class GmnSihnSsiInfo
+    Public Class SsiInfo
+    End Class
+End Class

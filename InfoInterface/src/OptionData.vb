@@ -1,0 +1,3 @@
+Public Class OptionData
+
+End Class

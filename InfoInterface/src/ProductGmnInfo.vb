@@ -1,0 +1,3 @@
+Public Class ProductGmnInfo
+
+End Class

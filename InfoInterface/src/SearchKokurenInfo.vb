@@ -1,0 +1,3 @@
+Public Class SearchKokurenInfo
+
+End Class

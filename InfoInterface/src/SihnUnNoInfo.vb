@@ -1,0 +1,3 @@
+Public Class SihnUnNoInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class SyutenData
+
+End Class

@@ -1,0 +1,3 @@
+Public Class TsvChemiBnriInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class TsvChemiKhnInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class TsvChemiThzInfo
+
+End Class

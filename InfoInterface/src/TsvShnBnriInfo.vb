@@ -1,0 +1,3 @@
+Public Class TsvShnBnriInfo
+
+End Class

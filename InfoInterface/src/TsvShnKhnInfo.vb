@@ -1,0 +1,3 @@
+Public Class TsvShnKhnInfo
+
+End Class

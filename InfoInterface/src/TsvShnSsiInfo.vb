@@ -1,0 +1,3 @@
+Public Class TsvShnSsiInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class TsvShnThzInfo
+
+End Class

@@ -1,0 +1,3 @@
+Public Class BnriCountry
+
+End Class

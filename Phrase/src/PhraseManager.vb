@@ -1,0 +1,3 @@
+Public Class PhraseManager
+
+End Class
