@@ -132,7 +132,7 @@ Public Class CCA002
         SetEventStart()
         LogOutPut.ProcStartWrtLog()
         Dim ghsbunruiFlg As Boolean = Nothing
-        Dim bstData As GmnBstInfo = Nothing
+        Dim bstData As BstInfo = Nothing
 
         Try
             ScreenParameter.DbAcc = New DbAccess()

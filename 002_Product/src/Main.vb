@@ -24,7 +24,7 @@ Public Class Main
     ''' </summary>
     ''' <remarks>アプリケーションを実行します。</remarks>
     <STAThread()> _
-    Public Shared Sub cl(ByVal CmdArgs() As String)
+    Public Shared Sub Main(ByVal CmdArgs() As String)
 
         '-- Mutex設定用変数定義 --'
         Dim appMutex As Threading.Mutex = Nothing

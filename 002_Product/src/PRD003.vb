@@ -429,18 +429,18 @@ Public Class PRD003
 
         Dim lngDataTable As LanguageData = New LanguageData(DbAcc)
         Dim nameDao As GmnNameMst
-        ' GMN_MODE_REF is editable like new and update. Delete and copy make the screen read-only
+        ' Insert, update and copy are editable. The preview modes make the screen read-only
         ' and hide Confirm so the link cannot change. Other modes leave the controls as they are.
         Select Case GmnMode
 
-            Case GMN_MODE_NEW, GMN_MODE_UPD, GMN_MODE_REF
+            Case GMN_MODE.insertMode, GMN_MODE.updateMode, GMN_MODE.copyMode
                 txtKokurenNum.ReadOnly = False
                 dgvSearchResult.Enabled = True
                 btnKokurenNumClear.Enabled = True
                 btnKokurenNumSearch.Enabled = True
                 btnClose.Visible = True
 
-            Case GMN_MODE_DEL, GMN_MODE_COPY
+            Case GMN_MODE.previewMode, GMN_MODE.multiplePreviewMode
                 txtKokurenNum.ReadOnly = True
                 dgvSearchResult.Enabled = False
                 btnKokurenNumClear.Enabled = False
@@ -449,7 +449,7 @@ Public Class PRD003
         End Select
         ' 画面モードに応じて翻訳設定を変える
         Select Case GmnMode
-            Case GMN_MODE_NEW, GMN_MODE_UPD, GMN_MODE_REF
+            Case GMN_MODE.insertMode, GMN_MODE.updateMode, GMN_MODE.copyMode
                 ' Cancel gets a different caption in read-only modes. When no translation is
                 ' found, the current text is kept.
                 nameDao = lngDataTable.GetKbnData(LangCode, GmnCode, btnCancel.Name, DEF_BTN_CANCEL)
@@ -458,7 +458,7 @@ Public Class PRD003
                 End If
                 btnCancel.Text = nameDao.KmkName
                 Exit Select
-            Case GMN_MODE_DEL, GMN_MODE_COPY
+            Case GMN_MODE.previewMode, GMN_MODE.multiplePreviewMode
                 nameDao = lngDataTable.GetKbnData(LangCode, GmnCode, btnCancel.Name, PRE_MODE_BTN_CANCEL)
                 If IsNothing(nameDao) Then
                     Exit Select
@@ -475,12 +475,12 @@ Public Class PRD003
     Private Sub SetActiveControl()
         LogOutPut.ProcStartWrtLog()
         Select Case GmnMode
-            Case GMN_MODE_NEW, GMN_MODE_UPD, GMN_MODE_REF
+            Case GMN_MODE.insertMode, GMN_MODE.updateMode, GMN_MODE.copyMode
                 Me.ActiveControl = txtKokurenNum
                 ' The caret is placed at the start without selecting the restored number.
                 txtKokurenNum.SelectionStart = 0
                 txtKokurenNum.SelectionLength = 0
-            Case GMN_MODE_DEL, GMN_MODE_COPY
+            Case GMN_MODE.previewMode, GMN_MODE.multiplePreviewMode
                 Me.ActiveControl = btnCancel
         End Select
         LogOutPut.ProcEndWrtLog()

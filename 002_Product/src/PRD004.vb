@@ -137,8 +137,8 @@ Public Class PRD004
         End If
 
         Select Case ScreenParameter.GmnMode
-            Case ScreenParameter.GMN_MODE.modifyMode, _
-                ScreenParameter.GMN_MODE.copyMode, ScreenParameter.GMN_MODE.insMode
+            Case ScreenParameter.GMN_MODE.updateMode, _
+                ScreenParameter.GMN_MODE.copyMode, ScreenParameter.GMN_MODE.insertMode
 
                 dgvSoseiList.Columns(ganyuuritu.Name).ReadOnly = False
                 dgvSoseiList.Columns(ganyuuritu.Name).DefaultCellStyle.SelectionBackColor = SystemColors.Highlight
@@ -190,7 +190,7 @@ Public Class PRD004
 
         Select Case ScreenParameter.GmnMode
             ''新規、修正、複写
-            Case ScreenParameter.GMN_MODE.insMode, ScreenParameter.GMN_MODE.modifyMode, _
+            Case ScreenParameter.GMN_MODE.insertMode, ScreenParameter.GMN_MODE.updateMode, _
                ScreenParameter.GMN_MODE.copyMode
                 MyBase.ActiveControl = txtCasSikibetuNum
                 ' Places the caret at the start with nothing selected.
@@ -616,7 +616,7 @@ Public Class PRD004
 
         Dim soseiItiran As DataTable
         Dim dr As DataRow
-        Dim gmnData As GmnInfo
+        Dim gmnData As ProductGmnInfo
 
         gmnData = ScreenParameter.GmnInfo
 
@@ -1497,7 +1497,7 @@ Public Class PRD004
         Dim soseiInfo As List(Of SsiInfo)
         Dim soseiTable As DataTable
         Dim dr As DataRow
-        Dim gmnData As GmnInfo
+        Dim gmnData As ProductGmnInfo
 
         ''現在の画面の値をグローバル領域に設定
         PutGmnData()
@@ -1552,7 +1552,7 @@ Public Class PRD004
         Dim soseiInfo As List(Of SsiInfo)
         Dim soseiTable As DataTable
         Dim dr As DataRow
-        Dim gmnData As GmnInfo
+        Dim gmnData As ProductGmnInfo
         Dim fraction As Decimal
         ' 10 ^ 3 is the Double 1000 stored as a Decimal. It sets the three-decimal precision of
         ' the converted rates.

@@ -98,7 +98,7 @@ Partial Public Class PRD005
         Common.LogOutPut.ProcStartWrtLog()
         '---------------------------------------------------------------------------------
         Select Case ScreenParameter.GmnMode
-            Case ScreenParameter.GMN_MODE.newMode _
+            Case ScreenParameter.GMN_MODE.insertMode _
                 , ScreenParameter.GMN_MODE.updateMode
                 '新規、更新の場合
 

@@ -60,11 +60,11 @@ Public Class PRD008
             Me.SetToolStripMenu()
 
             Dim cls As LanguageData
-            cls = New LanguageData(Me.ScreenParameter.DbAcc)
+            cls = New LanguageData(ScreenParameter.DbAcc)
 
-            Me.KoumokuTable = cls.GetGmnName(Me.ScreenParameter.LangCode, Me.GmnCode)
+            Me.KoumokuTable = cls.GetGmnName(ScreenParameter.LangCode, Me.GmnCode)
 
-            _dtGhsKbnName = cls.GetGhsKbnName(Me.ScreenParameter.LangCode)
+            _dtGhsKbnName = cls.GetGhsKbnName(ScreenParameter.LangCode)
 
             Me.doLoad()
 
@@ -84,14 +84,14 @@ Public Class PRD008
         LogOutPut.ProcStartWrtLog()
 
         '国ごとの混合物分類ツールの分類区分・분류근거
-        Dim knkyoInf As SihnKnkyoInfo = ProductModule.GetKnkyoInfo(Me.ScreenParameter.GmnInfo.gmnSihnGhsInfo.knkyoInf.ToList, _
+        Dim knkyoInf As SihnKnkyoInfo = ProductModule.GetKnkyoInfo(ScreenParameter.GmnInfo.gmnSihnGhsInfo.knkyoInf.ToList, _
                                                                    Me.BnriCountryCd, _
                                                                    Me.GhsClassCd)
 
         '製品番号・상품번호
-        Me.txtProductNum.Text = Me.ScreenParameter.GmnInfo.gmnSihnInfo.prodNo
+        Me.txtProductNum.Text = ScreenParameter.GmnInfo.gmnSihnInfo.prodNo
         '品名(製品名)・품명(상품명)
-        Me.txtProductName.Text = Me.ScreenParameter.GmnInfo.gmnSihnInfo.prodName
+        Me.txtProductName.Text = ScreenParameter.GmnInfo.gmnSihnInfo.prodName
 
         ' Needs _dtGhsKbnName to be loaded already. An unknown code shows an empty category.
         Me.txtCategories.Text = Me.GetKbnName(Me.GhsClassCd)
@@ -117,10 +117,10 @@ Public Class PRD008
         LogOutPut.ProcStartWrtLog()
 
         Dim cls As Common.LanguageData
-        cls = New Common.LanguageData(Me.ScreenParameter.DbAcc)
+        cls = New Common.LanguageData(ScreenParameter.DbAcc)
 
         '言語設定
-        If (Me.ScreenParameter.LangCode = PRE_MODE_BTN_CANCEL) Then
+        If (ScreenParameter.LangCode = PRE_MODE_BTN_CANCEL) Then
             '日本語
             Me.txtProductClassificationBasis.ImeMode = Windows.Forms.ImeMode.[On]
         Else
@@ -129,7 +129,7 @@ Public Class PRD008
         End If
 
         Dim knkyoGmn As GmnNameMst
-        Select Case Me.ScreenParameter.GmnMode
+        Select Case ScreenParameter.GmnMode
             ' In these modes the text is editable and the save button is shown. Modes not listed
             ' here leave both as they were.
             Case Controller.ScreenParameter.GMN_MODE.TOUROKU, Controller.ScreenParameter.GMN_MODE.KOUSIN, Controller.ScreenParameter.GMN_MODE.FUKUSEI
@@ -142,19 +142,19 @@ Public Class PRD008
         End Select
 
         'ボタンカスタマイズ
-        Select Case Me.ScreenParameter.GmnMode
+        Select Case ScreenParameter.GmnMode
             ' Editable modes use caption key "0" and view-only modes key "1". If the lookup
             ' returns nothing, the designer text stays.
             Case Controller.ScreenParameter.GMN_MODE.TOUROKU, Controller.ScreenParameter.GMN_MODE.KOUSIN, Controller.ScreenParameter.GMN_MODE.FUKUSEI
                 'キャンセル
-                knkyoGmn = cls.GetKbnData(Me.ScreenParameter.LangCode, Me.GmnCode, Me.btnCancel.Name, DEF_BTN_CANCEL)
+                knkyoGmn = cls.GetKbnData(ScreenParameter.LangCode, Me.GmnCode, Me.btnCancel.Name, DEF_BTN_CANCEL)
                 If Not IsNothing(knkyoGmn) Then
                     Me.btnCancel.Text = knkyoGmn.KmkName
                 End If
             Case Controller.ScreenParameter.GMN_MODE.KAKUNIN, Controller.ScreenParameter.GMN_MODE.DAIRI_KAKUNIN
 
                 'キャンセル
-                knkyoGmn = cls.GetKbnData(Me.ScreenParameter.LangCode, Me.GmnCode, Me.btnCancel.Name, PRE_MODE_BTN_CANCEL)
+                knkyoGmn = cls.GetKbnData(ScreenParameter.LangCode, Me.GmnCode, Me.btnCancel.Name, PRE_MODE_BTN_CANCEL)
                 If Not IsNothing(knkyoGmn) Then
                     Me.btnCancel.Text = knkyoGmn.KmkName
                 End If
@@ -171,7 +171,7 @@ Public Class PRD008
 
         LogOutPut.ProcStartWrtLog()
 
-        Select Case Me.ScreenParameter.GmnMode
+        Select Case ScreenParameter.GmnMode
             Case Controller.ScreenParameter.GMN_MODE.TOUROKU, Controller.ScreenParameter.GMN_MODE.KOUSIN, Controller.ScreenParameter.GMN_MODE.FUKUSEI
                 Me.ActiveControl = Me.txtProductClassificationBasis
 
@@ -201,14 +201,14 @@ Public Class PRD008
         Try
 
             Dim cls As LanguageData
-            cls = New LanguageData(Me.ScreenParameter.DbAcc)
+            cls = New LanguageData(ScreenParameter.DbAcc)
 
             'Inheritsで使用するフォーム名
             Dim m As GmnControlManager
             m = New GmnControlManager
 
             Dim GmnKbnName As GmnNameMst
-            GmnKbnName = cls.GetKbnData(Me.ScreenParameter.LangCode, Me.GmnCode, Me.Name, FORM)
+            GmnKbnName = cls.GetKbnData(ScreenParameter.LangCode, Me.GmnCode, Me.Name, FORM)
 
             m.SetFormText(GmnKbnName, Me)
 
@@ -230,13 +230,13 @@ Public Class PRD008
         Try
 
             Dim cls As LanguageData
-            cls = New LanguageData(Me.ScreenParameter.DbAcc)
+            cls = New LanguageData(ScreenParameter.DbAcc)
 
             Dim tsm As GmnControlManager
             tsm = New GmnControlManager
 
             Dim GmnKbnName As GmnNameMst
-            GmnKbnName = cls.GetKbnData(Me.ScreenParameter.LangCode, Me.GmnCode, Me.tsmiHelp.Name, HELP)
+            GmnKbnName = cls.GetKbnData(ScreenParameter.LangCode, Me.GmnCode, Me.tsmiHelp.Name, HELP)
 
             tsm.SetToolStripMenuItemText(GmnKbnName, Me.tsmiHelp)
 
@@ -257,7 +257,7 @@ Public Class PRD008
 
         Try
             '国ごとの混合物分類ツールの分類区分・분류근거
-            Dim knkyoInf As SihnKnkyoInfo = ProductModule.GetKnkyoInfo(Me.ScreenParameter.GmnInfo.gmnSihnGhsInfo.knkyoInf.ToList, _
+            Dim knkyoInf As SihnKnkyoInfo = ProductModule.GetKnkyoInfo(ScreenParameter.GmnInfo.gmnSihnGhsInfo.knkyoInf.ToList, _
                                                                        Me.BnriCountryCd, _
                                                                        Me.GhsClassCd)
 
@@ -392,7 +392,7 @@ Public Class PRD008
             Try
 
                 Dim GidPath As String
-                If PRE_MODE_BTN_CANCEL = Me.ScreenParameter.LangCode Then
+                If PRE_MODE_BTN_CANCEL = ScreenParameter.LangCode Then
                     '日本語
                     GidPath = IoPathManager.GidPathJp
                 Else

@@ -1,0 +1,83 @@
+Imports System.Reflection
+
+''' <summary>
+''' テスト共通処理: テストごとのデータベースと、プログラムが出すダイアログへの応答
+''' </summary>
+Public Class TestSupport
+
+    ''' <summary>
+    ''' 新しいデータベースファイルを指す。スタンドインが最初の接続で db/*.sql から作成する。
+    ''' </summary>
+    Public Shared Function NewDatabase() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "ghs_test_" & Guid.NewGuid().ToString("N") & ".db")
+        Environment.SetEnvironmentVariable("GHS_DB", path)
+        Return path
+    End Function
+
+    ''' <summary>
+    ''' テスト用データベースに対してSQLを実行する(値はパラメータで渡す)
+    ''' </summary>
+    Public Shared Function Query(ByVal sql As String, ParamArray values() As Object) As DataTable
+        Dim setting = Configuration.ConfigurationManager.ConnectionStrings("GHS")
+        Using con = System.Data.Common.DbProviderFactories.GetFactory(setting.ProviderName).CreateConnection()
+            con.ConnectionString = setting.ConnectionString
+            con.Open()
+            Using cmd = con.CreateCommand()
+                cmd.CommandText = sql
+                For i As Integer = 0 To values.Length - 1
+                    Dim p = cmd.CreateParameter()
+                    p.ParameterName = "@p" & i
+                    p.Value = values(i)
+                    cmd.Parameters.Add(p)
+                Next
+                Dim dt As New DataTable
+                Using reader = cmd.ExecuteReader()
+                    dt.Load(reader)
+                End Using
+                Return dt
+            End Using
+        End Using
+    End Function
+
+End Class
+
+''' <summary>
+''' プログラムのメッセージボックスに応答する。モーダルループの中でも動くWinFormsのタイマーで、
+''' 開いているメッセージボックスの本文を記録し、次の応答(なければ先頭のボタン)で閉じる。
+''' 通常の画面が表示されるたびに OnForm を呼ぶ。
+''' </summary>
+Public Class DialogWatcher
+    Implements IDisposable
+
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Public OnForm As Action(Of Form)
+
+    Private ReadOnly _timer As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        AddHandler _timer.Tick, AddressOf OnTick
+        _timer.Start()
+    End Sub
+
+    Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                Dim buttons = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
+                Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.None)
+                Dim target As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = answer)
+                If target Is Nothing Then target = buttons(0)
+                target.PerformClick()
+                Exit Sub
+            ElseIf f.Visible AndAlso OnForm IsNot Nothing Then
+                OnForm(f)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Stop()
+        _timer.Dispose()
+    End Sub
+End Class
