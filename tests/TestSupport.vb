@@ -15,7 +15,7 @@ Public Class TestSupport
     End Function
 
     ''' <summary>
-    ''' テスト用データベースに対してSQLを実行する(値はパラメータで渡す)
+    ''' テスト用データベースに対してSQLを実行し、結果を返す(値は @p0, @p1 … のパラメータで渡す)
     ''' </summary>
     Public Shared Function Query(ByVal sql As String, ParamArray values() As Object) As DataTable
         Dim setting = Configuration.ConfigurationManager.ConnectionStrings("GHS")
