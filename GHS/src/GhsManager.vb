@@ -393,7 +393,9 @@ Public Class GhsManager
             End If
 
             If setting Is Nothing OrElse ate <= 0 Then
-                If IsNoData(kbn) AndAlso comp.Value(column) <= 0 Then
+                '未知成分は考慮する含有率 (1%) 以上のものだけ数える
+                If IsNoData(kbn) AndAlso comp.Value(column) <= 0 _
+                   AndAlso comp.Ratio >= settings.Select(Function(s) s.Kryo).DefaultIfEmpty(0D).Min Then
                     unknown += comp.Ratio
                 End If
                 Continue For
@@ -434,13 +436,15 @@ Public Class GhsManager
     ''' </summary>
     ''' <remarks>
     ''' LIMIT_VALUE1: summation limit (Cat 1: 5, Cat 2: 10, Cat 3: 10); LIMIT_VALUE2: the limit
-    ''' for ingredients where additivity may not apply (Cat 1: 1, Cat 2: 3).
+    ''' for ingredients where additivity may not apply (Cat 1: 1, Cat 2: 3). Cat 1 sub-categories
+    ''' are summed 1A, 1A+1B, 1A+1B+1C; 10×Cat1+Cat2 at a tenth of the Cat 3 limit is Cat 3 too.
     ''' </remarks>
     Private Function JudgeSkin(ByVal country As String, ByVal classCd As String) As JudgeResult
         Dim judge As New JudgeResult
         Dim sum1 As Decimal = 0D
         Dim sum2 As Decimal = 0D
         Dim sum3 As Decimal = 0D
+        Dim subSum As New Dictionary(Of String, Decimal)
         Dim worst1 As String = String.Empty
         Dim noAdd1 As New List(Of String)
         Dim noAdd2 As New List(Of String)
@@ -468,7 +472,7 @@ Public Class GhsManager
             End If
             If isCat1 Then
                 sum1 += comp.Ratio
-                worst1 = Worse(worst1, kbn)
+                subSum(kbn) = If(subSum.ContainsKey(kbn), subSum(kbn), 0D) + comp.Ratio
                 parts.Add(comp.Label & " " & KbnLabel(kbn))
             ElseIf kbn = CODE_KBN_CATEGORY_2 Then
                 sum2 += comp.Ratio
@@ -482,13 +486,26 @@ Public Class GhsManager
         Dim sumText As String = "Skin summation: Cat1 " & FormatValue(sum1) & "%, 10×Cat1+Cat2 = " & FormatValue(WEIGHT * sum1 + sum2) _
                                 & "%, 10×Cat1+Cat2+Cat3 = " & FormatValue(WEIGHT * sum1 + sum2 + sum3) & "% (" & String.Join("; ", parts) & ")"
 
+        '区分1の細区分: 1A の合計、1A+1B、1A+1B+1C の順に限界と比べる (細区分なしの区分1があれば区分1)
+        Dim sumCat1 As String = CODE_KBN_CATEGORY_1
+        If Not subSum.ContainsKey(CODE_KBN_CATEGORY_1) Then
+            Dim cumulative As Decimal = 0D
+            For Each subKbn As String In New String() {CODE_KBN_CATEGORY_1A, CODE_KBN_CATEGORY_1B, CODE_KBN_CATEGORY_1C}
+                cumulative += If(subSum.ContainsKey(subKbn), subSum(subKbn), 0D)
+                sumCat1 = subKbn
+                If cumulative >= Lim(country, classCd, subKbn, 1, 5D) Then
+                    Exit For
+                End If
+            Next
+        End If
+
         If noAdd1.Count > 0 Then
             judge.KbnCd = worst1
             judge.Basis = "Skin, additivity not applicable (acid/base/pH/other): " & String.Join("; ", noAdd1) _
                           & " ≥ " & FormatValue(Lim(country, classCd, CODE_KBN_CATEGORY_1, 2, 1D)) & "% → " & KbnLabel(worst1) & "."
-        ElseIf sum1 > 0 AndAlso sum1 >= Lim(country, classCd, worst1, 1, 5D) Then
-            judge.KbnCd = worst1
-            judge.Basis = sumText & " → " & KbnLabel(worst1) & "."
+        ElseIf sum1 > 0 AndAlso sum1 >= Lim(country, classCd, sumCat1, 1, 5D) Then
+            judge.KbnCd = sumCat1
+            judge.Basis = sumText & " → " & KbnLabel(sumCat1) & "."
         ElseIf noAdd2.Count > 0 Then
             judge.KbnCd = CODE_KBN_CATEGORY_2
             judge.Basis = "Skin, additivity not applicable: " & String.Join("; ", noAdd2) _
@@ -496,7 +513,9 @@ Public Class GhsManager
         ElseIf WEIGHT * sum1 + sum2 >= Lim(country, classCd, CODE_KBN_CATEGORY_2, 1, 10D) Then
             judge.KbnCd = CODE_KBN_CATEGORY_2
             judge.Basis = sumText & " → Cat 2."
-        ElseIf WEIGHT * sum1 + sum2 + sum3 >= Lim(country, classCd, CODE_KBN_CATEGORY_3, 1, 10D) Then
+        ElseIf WEIGHT * sum1 + sum2 + sum3 >= Lim(country, classCd, CODE_KBN_CATEGORY_3, 1, 10D) _
+               OrElse (WEIGHT * sum1 + sum2 > 0 AndAlso WEIGHT * sum1 + sum2 >= Lim(country, classCd, CODE_KBN_CATEGORY_3, 1, 10D) / WEIGHT) Then
+            '区分3: 10×区分1+区分2 が限界の1/10 (1%) 以上でも区分3
             judge.KbnCd = CODE_KBN_CATEGORY_3
             judge.Basis = sumText & " → Cat 3."
         Else
@@ -511,7 +530,8 @@ Public Class GhsManager
     ''' </summary>
     ''' <remarks>
     ''' Skin Cat 1 components count as eye Cat 1. LIMIT_VALUE1: Cat 1: 3, Cat 2A/2B: 10;
-    ''' LIMIT_VALUE2: no-additivity limit (Cat 1: 1, Cat 2: 3).
+    ''' LIMIT_VALUE2: no-additivity limit (Cat 1: 1, Cat 2: 3). Cat 2B only when every relevant
+    ''' component is Cat 2B; otherwise Cat 2 summation gives Cat 2A.
     ''' </remarks>
     Private Function JudgeEye(ByVal country As String, ByVal classCd As String) As JudgeResult
         Dim judge As New JudgeResult
@@ -551,8 +571,8 @@ Public Class GhsManager
             End If
         Next
 
-        Dim sumText As String = "Eye summation: Cat1 " & FormatValue(sum1) & "%, 10×Cat1+Cat2A = " & FormatValue(WEIGHT * sum1 + sum2A) _
-                                & "%, +Cat2B = " & FormatValue(WEIGHT * sum1 + sum2A + sum2B) & "% (" & String.Join("; ", parts) & ")"
+        Dim sumText As String = "Eye summation: Cat1 " & FormatValue(sum1) & "%, 10×Cat1+Cat2 = " & FormatValue(WEIGHT * sum1 + sum2A + sum2B) _
+                                & "% (" & String.Join("; ", parts) & ")"
 
         If noAdd1.Count > 0 Then
             judge.KbnCd = CODE_KBN_CATEGORY_1
@@ -565,12 +585,13 @@ Public Class GhsManager
             judge.KbnCd = CODE_KBN_CATEGORY_2A
             judge.Basis = "Eye, additivity not applicable: " & String.Join("; ", noAdd2) _
                           & " ≥ " & FormatValue(Lim(country, classCd, CODE_KBN_CATEGORY_2A, 2, 3D)) & "% → Cat 2A."
-        ElseIf WEIGHT * sum1 + sum2A >= Lim(country, classCd, CODE_KBN_CATEGORY_2A, 1, 10D) Then
-            judge.KbnCd = CODE_KBN_CATEGORY_2A
-            judge.Basis = sumText & " → Cat 2A."
-        ElseIf WEIGHT * sum1 + sum2A + sum2B >= Lim(country, classCd, CODE_KBN_CATEGORY_2B, 1, 10D) Then
+        ElseIf sum1 + sum2A = 0D AndAlso sum2B >= Lim(country, classCd, CODE_KBN_CATEGORY_2B, 1, 10D) Then
+            '区分2B: 関連成分がすべて区分2Bのとき
             judge.KbnCd = CODE_KBN_CATEGORY_2B
             judge.Basis = sumText & " → Cat 2B."
+        ElseIf WEIGHT * sum1 + sum2A + sum2B >= Lim(country, classCd, CODE_KBN_CATEGORY_2A, 1, 10D) Then
+            judge.KbnCd = CODE_KBN_CATEGORY_2A
+            judge.Basis = sumText & " → Cat 2A."
         Else
             Return NoneJudge(classCd, sumText & ": below the limits.")
         End If
