@@ -55,4 +55,21 @@ Public Class StartTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Mono keeps named mutexes inside one process, so the other copy is this test holding
+    ''' Product's mutex.
+    ''' </summary>
+    <Test, Timeout(120000)>
+    Public Sub A_second_copy_gives_E0001_and_no_screen()
+        Dim e0001 = CStr(TestSupport.Query("SELECT MSG_TEXT FROM MESSAGE_MST WHERE MSG_KBN = 'E' AND MSG_CD = '0001' AND LANG_CD = '2'").Rows(0)(0))
+        Using running As New Threading.Mutex(True, "Product"), w As New DialogWatcher()
+            Dim opened As New List(Of String)
+            w.OnForm = Sub(f) opened.Add(f.Name)
+            Product.Main.Main(New String() {})
+            CollectionAssert.AreEqual({e0001}, w.Messages)
+            CollectionAssert.IsEmpty(opened)
+            running.ReleaseMutex()
+        End Using
+    End Sub
+
 End Class
