@@ -545,7 +545,7 @@ Public Class PRD009
         i = 0
         For Each tsvWork As TsvSeihinInfo In tsvParsInfoList
             i = i + 1
-            prod010Detail(tsvWork.tsvShnKhnInfo.prodNo, tsvWork.tsvShnKhnInfo.prodName, tsvWork.tsvShnKhnInfo.bnriCountry, prodChk(tsvWork.tsvShnKhnInfo.prodNo), i, prd010DetailList, shnNormalNum, shnErrorNum)
+            prod010Detail(tsvWork.tsvShnKhnInfo.prodNo, tsvWork.tsvShnKhnInfo.prodName, tsvWork.tsvShnKhnInfo.bnriCountry, prodChk(tsvWork.tsvShnKhnInfo.prodNo), shnLoopCnt, prd010DetailList, shnNormalNum, shnErrorNum)
         Next   'tsvShnInfoList
 
         '対象データのチェック
@@ -680,9 +680,9 @@ Public Class PRD009
             tmpPrd010.BNRI_COUNTRY_NAME = bnriCountryName
         End If
 
-        ' Products past SIHN_IMPORT_MAX are marked W0057 with the limit as a parameter and counted
-        ' neither as success nor as failure. The two counts can therefore add up to less than the
-        ' number of rows.
+        ' shnProcNum is the number of products in the file. Over SIHN_IMPORT_MAX nothing is saved,
+        ' so every row is marked W0057 with the limit as a parameter and counted neither as success
+        ' nor as failure.
         If shnProcNum > Integer.Parse(CommonVar.GetSystemConfigValue("SIHN_IMPORT_MAX")) Then
             Dim fixedStringList As List(Of String) = New List(Of String)
             fixedStringList.Add(CommonVar.GetSystemConfigValue("SIHN_IMPORT_MAX"))
@@ -924,8 +924,7 @@ Public Class PRD009
 
                 prgDialog = New Controller.ProgressDialogControl
                 prgDialog.Show(dialogTitle, dialogText)
-                ' On success the form stays disabled because it is hidden. Only the failure paths
-                ' enable it again.
+                ' Every path enables the form again; a disabled form is not closed by CloseGmn on Mono.
                 Me.Enabled = False
                 Me.Refresh()
 
@@ -942,6 +941,7 @@ Public Class PRD009
                 ScreenParameter.DbAcc.Commit()
 
                 PRD010.reflectionGmn()
+                Me.Enabled = True
                 Me.Hide()
                 PRD010.Show()
                 PRD010.Activate()
