@@ -64,11 +64,12 @@ Public Class DialogWatcher
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                Dim buttons = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
-                Dim answer As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.None)
-                Dim target As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = answer)
-                If target Is Nothing Then target = buttons(0)
-                target.PerformClick()
+                If Answers.Count > 0 Then
+                    ' The modal loop ends with the form's DialogResult, which MessageBox.Show returns.
+                    f.DialogResult = Answers.Dequeue()
+                Else
+                    CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())(0).PerformClick()
+                End If
                 Exit Sub
             ElseIf f.Visible AndAlso OnForm IsNot Nothing Then
                 OnForm(f)

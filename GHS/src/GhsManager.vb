@@ -127,6 +127,8 @@ Public Class GhsManager
     Private zoukiSummary As Dictionary(Of String, String)
     ''' <summary>成分</summary>
     Private components As List(Of Component)
+    ''' <summary>言語コード (gmnLangCd: "1" は根拠を日本語で書く)</summary>
+    Private langCd As String
 #End Region
 
 #Region "公開メソッド"
@@ -161,6 +163,7 @@ Public Class GhsManager
             End If
 
             '設定XMLの読込
+            langCd = gmnInfo.gmnLangCd
             blockConfig = ReadBlockConfig(blockConfigXml)
             zoukiSummary = ReadZoukiSummary(zoukiSummaryXml)
 
@@ -347,7 +350,7 @@ Public Class GhsManager
         'ビルディングブロック (a category the country does not adopt is replaced by REP_KBN_CD)
         Dim finalKbn As String = ApplyBlock(country, classCd, judge.KbnCd)
         If finalKbn <> judge.KbnCd Then
-            judge.Basis &= " " & KbnLabel(judge.KbnCd) & " is not adopted by country " & country & ": " & KbnLabel(finalKbn) & "."
+            judge.Basis &= " Building block not adopted by country " & country & ": " & KbnLabel(judge.KbnCd) & " → " & KbnLabel(finalKbn) & "."
             judge.KbnCd = finalKbn
         End If
         For Each row As String() In judge.Thz
@@ -355,6 +358,11 @@ Public Class GhsManager
         Next
         judge.Thz.RemoveAll(Function(r) Not (r(1) = CODE_KBN_CATEGORY_1 OrElse r(1) = CODE_KBN_CATEGORY_2 _
                                               OrElse r(1) = CODE_KBN_CATEGORY_3))
+
+        '標的臓器があれば分類は「区分あり（標的臓器参照）」: PRD005 の単回/反復コンボは 35 で区分を示す
+        If judge.Thz.Count > 0 Then
+            judge.KbnCd = CODE_KBN_CATEGORY_EXIST
+        End If
 
         Return judge
     End Function
@@ -783,7 +791,7 @@ Public Class GhsManager
         Dim c1 As Decimal = 0D
         Dim c2 As Decimal = 0D
         Dim c3 As Decimal = 0D
-        Dim c4 As Decimal = 0D
+        Dim sumAll As Decimal = 0D
         Dim parts As New List(Of String)
 
         For Each comp As Component In components
@@ -811,9 +819,11 @@ Public Class GhsManager
                     c3 += comp.Ratio
                     parts.Add(comp.Label & " Cat 3")
                 Case CODE_KBN_CATEGORY_4
-                    c4 += comp.Ratio
                     parts.Add(comp.Label & " Cat 4")
             End Select
+            If {CODE_KBN_CATEGORY_1, CODE_KBN_CATEGORY_2, CODE_KBN_CATEGORY_3, CODE_KBN_CATEGORY_4}.Contains(kbn) Then
+                sumAll += comp.Ratio
+            End If
         Next
 
         Dim sumText As String = If(isChronic, "Chronic", "Acute") & " aquatic summation: M×Cat1 " & FormatValue(c1) _
@@ -828,9 +838,8 @@ Public Class GhsManager
         ElseIf WEIGHT * WEIGHT * c1 + WEIGHT * c2 + c3 > 0 _
                AndAlso WEIGHT * WEIGHT * c1 + WEIGHT * c2 + c3 >= Lim(country, classCd, CODE_KBN_CATEGORY_3, 1, 25D) Then
             judge.KbnCd = CODE_KBN_CATEGORY_3
-        ElseIf isChronic AndAlso components.Any(Function(c) Not IsNoData(c.Kbn(classCd))) _
-               AndAlso SumOfKbn(classCd, {CODE_KBN_CATEGORY_1, CODE_KBN_CATEGORY_2, CODE_KBN_CATEGORY_3, CODE_KBN_CATEGORY_4}) _
-                   >= Lim(country, classCd, CODE_KBN_CATEGORY_4, 1, 25D) Then
+        ElseIf isChronic AndAlso sumAll > 0 AndAlso sumAll >= Lim(country, classCd, CODE_KBN_CATEGORY_4, 1, 25D) Then
+            '区分4: 区分1+2+3+4 の合計 (M を掛けない)
             judge.KbnCd = CODE_KBN_CATEGORY_4
         Else
             Return NoneJudge(classCd, sumText & ": below the limits.")
@@ -1051,11 +1060,6 @@ Public Class GhsManager
         Return CODE_KBN_CATEGORY_OUT_OF_CATEGORY
     End Function
 
-    ''' <summary>区分の含有率合計 (stored categories)</summary>
-    Private Function SumOfKbn(ByVal classCd As String, ByVal kbnList As String()) As Decimal
-        Return components.Where(Function(c) kbnList.Contains(c.Kbn(classCd))).Sum(Function(c) c.Ratio)
-    End Function
-
     ''' <summary>臓器のまとめ先 (organ summary XML; not listed: the organ itself)</summary>
     Private Function SummaryZouki(ByVal zoukiCd As String) As String
         If zoukiSummary.ContainsKey(zoukiCd) Then
@@ -1100,7 +1104,7 @@ Public Class GhsManager
             Case CODE_KBN_CATEGORY_JYUNYU : Return "Lactation"
             Case CODE_KBN_CATEGORY_OUT_OF_CATEGORY : Return "Not classified"
             Case CODE_KBN_CATEGORY_NOT_APPLICABLE : Return "Not applicable"
-            Case CODE_KBN_CATEGORY_NO_DATA_AVAILABLE : Return "No data"
+            Case CODE_KBN_CATEGORY_NO_DATA_AVAILABLE : Return "Classification not possible"
             Case Else : Return "code " & kbnCd
         End Select
     End Function
@@ -1162,8 +1166,65 @@ Public Class GhsManager
             item.classCd = classCd
             list.Add(item)
         End If
-        item.konkyoNaiyo = basis
+        item.konkyoNaiyo = Localize(basis)
     End Sub
+
+    ''' <summary>
+    ''' 根拠の言語 (SIHN_KNKYO_MST is kept per LANG_CD and the screens show the current language's row:
+    ''' for Japanese, "1", the English terms of the basis are replaced, longest first)
+    ''' </summary>
+    Private Function Localize(ByVal basis As String) As String
+        If langCd <> "1" Then
+            Return basis
+        End If
+        Dim result As String = basis
+        For Each term As String() In JA_TERMS.OrderByDescending(Function(t) t(0).Length)
+            result = result.Replace(term(0), term(1))
+        Next
+        Return result
+    End Function
+
+    ''' <summary>根拠の日本語表記 {English, 日本語}</summary>
+    Private Shared ReadOnly JA_TERMS As String()() = { _
+        New String() {"Physical hazard: not derivable from the components' data (test data of the mixture needed)", "物理化学的危険性: 成分のデータからは判定できない（混合物の試験データが必要）"}, _
+        New String() {"Building block not adopted by country", "ビルディングブロック不採用 分類国"}, _
+        New String() {"Acute toxicity additivity", "急性毒性 加算式"}, _
+        New String() {"no component with an ATE or category", "ATE又は区分のある成分なし"}, _
+        New String() {"conversion value", "換算値"}, _
+        New String() {"% deducted", "% を補正"}, _
+        New String() {"unknown", "未知成分"}, _
+        New String() {" from ", " 成分: "}, _
+        New String() {"Skin, additivity not applicable (acid/base/pH/other)", "皮膚 加算法が適用できない成分（酸・塩基・pH等）"}, _
+        New String() {"Skin, additivity not applicable", "皮膚 加算法が適用できない成分"}, _
+        New String() {"Eye, additivity not applicable (acid/base/pH/other)", "眼 加算法が適用できない成分（酸・塩基・pH等）"}, _
+        New String() {"Eye, additivity not applicable", "眼 加算法が適用できない成分"}, _
+        New String() {"Skin summation", "皮膚 加算法"}, _
+        New String() {"Eye summation", "眼 加算法"}, _
+        New String() {"(eye/skin)", "（眼/皮膚）"}, _
+        New String() {"below the limits", "限界値未満"}, _
+        New String() {"below limit", "限界値未満"}, _
+        New String() {"STOT cut-off values", "特定標的臓器毒性 濃度限界"}, _
+        New String() {"Cut-off values", "濃度限界"}, _
+        New String() {"no classified component", "分類された成分なし"}, _
+        New String() {" organ ", " 臓器 "}, _
+        New String() {"sum (", "合計 ("}, _
+        New String() {"mixture", "混合物"}, _
+        New String() {"Aspiration", "誤えん有害性"}, _
+        New String() {"viscosity not stored", "動粘性率は未登録"}, _
+        New String() {"Chronic aquatic summation", "水生環境有害性 長期 加算法"}, _
+        New String() {"Acute aquatic summation", "水生環境有害性 短期 加算法"}, _
+        New String() {"Flammable gas: no component with flammable limits", "可燃性ガス: 燃焼範囲のある成分なし"}, _
+        New String() {"Flammable gas (Le Chatelier)", "可燃性ガス（ルシャトリエ）"}, _
+        New String() {"Oxidizing gas: no component with an oxygen equivalence coefficient", "酸化性ガス: 酸素等価係数のある成分なし"}, _
+        New String() {"Oxidizing gas", "酸化性ガス"}, _
+        New String() {" against ", " 判定値 "}, _
+        New String() {"Not classified", "区分外"}, _
+        New String() {"Not applicable", "分類対象外"}, _
+        New String() {"Classification not possible", "分類できない"}, _
+        New String() {"Lactation", "授乳影響"}, _
+        New String() {"Cat ", "区分"}, _
+        New String() {"Cat", "区分"}, _
+        New String() {"code ", "コード "}}
 
     ''' <summary>標的臓器の追加 (RENBAN numbered per country and TH_KBN)</summary>
     Private Sub AddThz(ByVal list As List(Of GmnSihnGhsInfo.SihnThzInfo), ByVal country As String, ByVal judge As JudgeResult)

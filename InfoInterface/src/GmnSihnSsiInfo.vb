@@ -9,8 +9,8 @@ Public Class GmnSihnSsiInfo
     ''' 組成（SIHN_SSI_MST の1行）
     ''' One component of a product.
     ''' </summary>
-    ''' <remarks>含有率・換算率も文字列で保持します（空文字は未入力）。</remarks>
-    Public Class SsiInfo
+    ''' <remarks>含有率・換算率も文字列で保持します（空文字は未入力）。値型: PRD004 は New なしの変数に項目を設定してリストに加えます。</remarks>
+    Public Structure SsiInfo
 
         ''' <summary>
         ''' 成分一覧（DataTable）の列名
@@ -51,7 +51,7 @@ Public Class GmnSihnSsiInfo
         Public Property Syuten As String
         ''' <summary>出典名称</summary>
         Public Property SyutenName As String
-    End Class
+    End Structure
 #End Region
 
 #Region "プロパティ"
