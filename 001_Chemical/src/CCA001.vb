@@ -138,7 +138,7 @@ Public Class CCA001
 
                 cmbReference.SelectedIndex = REFERENCE_CLEAR
 
-                dgvSelectReselt.DataSource = ""
+                dgvSelectReselt.DataSource = Nothing
 
                 cmbSearchCondition.SelectedValue = SEARCHCONDITION_CLEAR
 

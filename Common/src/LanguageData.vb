@@ -374,7 +374,7 @@ Public Class LanguageData
     End Function
 
     ''' <summary>
-    ''' 物質がGHS分類を持つ出典を取得する (with their SystemFlag)
+    ''' ユーザー出典と、物質がGHS分類を持つシステム出典を取得する (with their SystemFlag)
     ''' </summary>
     ''' <param name="langCd">言語コード</param>
     ''' <param name="bstNo">物質番号</param>
@@ -383,7 +383,7 @@ Public Class LanguageData
         Dim param As New List(Of DbAccParameter)
         setParameter(param, "@BST_NO", bstNo, NVarCharColumn)
         Dim result As List(Of SyutenData) = ReadSyutenList(langCd, _
-            "WHERE SYUTEN.SYUTEN_CD IN (SELECT GHS.SYUTEN_CD FROM BST_GHS_MST GHS WHERE GHS.BST_NO = @BST_NO) ", param)
+            "WHERE SYUTEN.SYSTEM_FLAG <> 1 OR SYUTEN.SYUTEN_CD IN (SELECT GHS.SYUTEN_CD FROM BST_GHS_MST GHS WHERE GHS.BST_NO = @BST_NO) ", param)
         LogOutPut.ProcEndWrtLog()
         Return result
     End Function
