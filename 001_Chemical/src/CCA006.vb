@@ -377,6 +377,7 @@ Public Class CCA006
                     ScreenParameter.DbAcc.Commit()
                     '検索結果画面にデータを詰めて一覧画面に遷移する
                     CCA007.reflectionGmn()
+                    Me.Enabled = True
                     Me.Hide()
                     CCA007.Show()
                     CCA007.Activate()
@@ -834,7 +835,7 @@ Public Class CCA006
                     End If
                     okDet.tsvBstGhsInfo.Add(ghsList)
                     okDet.tsvBstKnkyoInfo.Add(knkyoList)
-                ElseIf CDbl(tabKey.Substring(tabKey.Length - 1, 1)) > 1 Then
+                ElseIf CDbl(tabKey.Substring(tabKey.LastIndexOf("-") + 1)) > 1 Then
                     thzList = New BstThzInfo
                     ' renban numbers these rows 1, 2, 3 within the substance in file order. Rows
                     ' that later fail a check are still counted.
@@ -1383,7 +1384,7 @@ Public Class CCA006
                     '225エラー不整合チェック
                     If CDbl(thz.thKbn) = 1 Then
                         If (thz.kbnCd <> String.Empty And thz.keiroCd <> String.Empty And thz.keiroCd <> String.Empty) Then
-                            If thz.keiroCd = "15" Then
+                            If thz.kbnCd = "15" Then
                                 If Not (thz.zoukiCd = "2" Or thz.zoukiCd = "1") Or thz.keiroCd <> "0" Then
                                     importErrLog(Lno, "W", "0231", chkErrList)
                                     errFlg = "ERR"

@@ -1298,6 +1298,8 @@ Public Class PRD004
             Dim dc As New DataCheck
 
             If dgvSoseiList.Columns(e.ColumnIndex) Is ganyuuritu Then
+                ' The edited content is put into the row first, so the total below counts it.
+                dgvSoseiList.CommitEdit(DataGridViewDataErrorContexts.Commit)
 
                 If (dgvSoseiList.Rows.Count > 0) Then
                     Dim dt As DataTable
@@ -1341,9 +1343,9 @@ Public Class PRD004
                     If dc.IsEmpty(txtKanzanGoukei.Text) _
                         OrElse txtKanzanGoukei.Text = 0 Then
 
-                        ' Removing a bound grid row deletes its row from the composition
-                        ' DataTable, so the total below reflects the removal.
-                        dgvSoseiList.Rows.RemoveAt(e.RowIndex)
+                        ' The row is deleted from the composition DataTable through its view, so the
+                        ' total below reflects the removal.
+                        CType(dgvSoseiList.Rows(e.RowIndex).DataBoundItem, DataRowView).Delete()
 
                         If (dgvSoseiList.Rows.Count > 0) Then
                             dt = CType(dgvSoseiList.DataSource, DataTable)

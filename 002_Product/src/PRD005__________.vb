@@ -692,7 +692,7 @@ Partial Public Class PRD005
         If GetComboControls.Where(Function(c) c Is cmb AndAlso Not IsNothing(c.SelectedValue) AndAlso Not c.SelectedValue = String.Empty).Count > 0 Then
             If ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsThzInf.Where(
                                                                                     Function(st) st.bnriCountry = bnriCountryCd AndAlso _
-                                                                                                 st.classCd = thKbn AndAlso _
+                                                                                                 st.classCd = GetGhsClassCd(_gmnList, cmb.Name) AndAlso _
                                                                                                  st.thKbn = thKbn).Count = 0 Then
                 Return True
             End If

@@ -987,7 +987,7 @@ Public Class PRD007
 
             'クリックされた列がdeleteならその行を削除
             If Not e.RowIndex < 0 AndAlso dgvProductTargetOrgan.Columns(e.ColumnIndex) Is delete Then
-                dgvProductTargetOrgan.Rows.RemoveAt(e.RowIndex)
+                CType(dgvProductTargetOrgan.Rows(e.RowIndex).DataBoundItem, DataRowView).Delete()
             End If
 
         Catch ex As System.Exception

@@ -192,6 +192,31 @@ Public Class GmnControlManager
         column.DisplayMember = "Name"
         column.ValueMember = "Value"
         column.DataSource = items
+        If Not IsNothing(column.DataGridView) Then
+            RemoveHandler column.DataGridView.CellValueChanged, AddressOf ComboCellValueChanged
+            AddHandler column.DataGridView.CellValueChanged, AddressOf ComboCellValueChanged
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 一覧のコンボボックスで選んだ項目の値を格納する
+    ''' Mono's combo cell stores the chosen item's display name; the item's Value is stored instead.
+    ''' </summary>
+    Private Shared Sub ComboCellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
+            Return
+        End If
+        Dim grid As DataGridView = CType(sender, DataGridView)
+        Dim column As DataGridViewComboBoxColumn = TryCast(grid.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If IsNothing(column) OrElse Not TypeOf column.DataSource Is List(Of CmbItem) Then
+            Return
+        End If
+        Dim items As List(Of CmbItem) = CType(column.DataSource, List(Of CmbItem))
+        Dim value As String = Convert.ToString(grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        Dim found As CmbItem = items.FirstOrDefault(Function(item) item.Name = value)
+        If Not IsNothing(found) AndAlso Not items.Any(Function(item) item.Value = value) Then
+            grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = found.Value
+        End If
     End Sub
 #End Region
 
