@@ -6,6 +6,7 @@ Public Class StartTests
 
     <SetUp>
     Public Sub SetUp()
+        TestSupport.ResetPrograms()
         TestSupport.NewDatabase()
         ' The option row says English, so the first screen must show the English names; the
         ' search buttons' English names are marked so that the designer's "Search" can't pass.

@@ -15,6 +15,34 @@ Public Class TestSupport
     End Function
 
     ''' <summary>
+    ''' 前のテストが残した画面と共有状態を片付け、プログラムを起動直後の状態に戻す
+    ''' </summary>
+    Public Shared Sub ResetPrograms()
+        ' Closed as on exit, so that no screen calls Application.Exit outside a message loop.
+        SetShared(GetType(Controller.Task), "_isApplicationExit", True)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+            f.Dispose()
+        Next
+        Application.RaiseIdle(EventArgs.Empty)
+        For Each name In {"_isEvent", "_autoFormClose", "_isApplicationExit"}
+            SetShared(GetType(Controller.Task), name, False)
+        Next
+        For Each program In {GetType(Chemical.Main).Assembly, GetType(Product.Main).Assembly}
+            Dim root = program.GetName().Name
+            Dim forms = program.GetType(root & ".My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            For Each p In forms.GetType().GetProperties().Where(Function(x) GetType(Form).IsAssignableFrom(x.PropertyType))
+                p.SetValue(forms, Nothing)
+            Next
+        Next
+        Common.CommonVar.SystemConfigList = Nothing
+    End Sub
+
+    Private Shared Sub SetShared(ByVal type As Type, ByVal name As String, ByVal value As Object)
+        type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, value)
+    End Sub
+
+    ''' <summary>
     ''' テスト用データベースに対してSQLを実行し、結果を返す(値は @p0, @p1 … のパラメータで渡す)
     ''' </summary>
     Public Shared Function Query(ByVal sql As String, ParamArray values() As Object) As DataTable
@@ -54,6 +82,7 @@ Public Class DialogWatcher
     Public OnForm As Action(Of Form)
 
     Private ReadOnly _timer As New Timer With {.Interval = 100}
+    Private ReadOnly _pending As New HashSet(Of Form)
 
     Public Sub New()
         AddHandler _timer.Tick, AddressOf OnTick
@@ -71,8 +100,13 @@ Public Class DialogWatcher
                     CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())(0).PerformClick()
                 End If
                 Exit Sub
-            ElseIf f.Visible AndAlso OnForm IsNot Nothing Then
-                OnForm(f)
+            ElseIf f.Visible AndAlso OnForm IsNot Nothing AndAlso Not _pending.Contains(f) Then
+                ' Run after this tick: a message box that OnForm brings up needs the timer ticking.
+                _pending.Add(f)
+                f.BeginInvoke(New Action(Sub()
+                                             _pending.Remove(f)
+                                             If OnForm IsNot Nothing Then OnForm(f)
+                                         End Sub))
             End If
         Next
     End Sub
