@@ -16,6 +16,7 @@ Public Class GhsTests
 
     <SetUp>
     Public Sub SetUp()
+        TestSupport.ResetPrograms()
         TestSupport.NewDatabase()
         TestSupport.Query("UPDATE OPTION_MST SET LANG_CD = @p0", "2")
     End Sub
@@ -149,20 +150,11 @@ Public Class GhsTests
             Application.RaiseIdle(EventArgs.Empty)
 
             Dim before = info.gmnSihnGhsInfo.ghsInf.Select(Function(g) g.bnriCountryCd & g.classCd & "=" & g.kbnCd).ToArray
-            w.Dispose()
-            Using no As New Timer With {.Interval = 50}
-                ' Mono's message box buttons carry no DialogResult, so DialogWatcher's queue can't answer No: click the 2nd button.
-                AddHandler no.Tick, Sub()
-                                        Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                        If box IsNot Nothing Then CType(box.GetType().GetField("buttons", AnyInstance).GetValue(box), Button())(1).PerformClick()
-                                    End Sub
-                no.Start()
-                Click(prd005, "btnBunruiZikkou")
-            End Using
+            w.Answers.Enqueue(DialogResult.No)
+            Click(prd005, "btnBunruiZikkou")
             CollectionAssert.AreEqual(before, info.gmnSihnGhsInfo.ghsInf.Select(Function(g) g.bnriCountryCd & g.classCd & "=" & g.kbnCd).ToArray, "No changes nothing")
             Assert.IsTrue(info.gmnSihnGhsInfo.knkyoInf.All(Function(k) String.IsNullOrEmpty(k.konkyoNaiyo)))
 
-            w = New DialogWatcher()
             Click(prd005, "btnBunruiZikkou")
             Dim ghs = info.gmnSihnGhsInfo
             For Each country As String In {"1", "2"}

@@ -36,6 +36,13 @@ Public Class TestSupport
             Next
         Next
         Common.CommonVar.SystemConfigList = Nothing
+        ' An Application.Exit outside a message loop stays queued on Mono and would end the next
+        ' modal loop at once: a short loop of its own takes it.
+        Using flush As New Form With {.ShowInTaskbar = False}, t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub() flush.Close()
+            t.Start()
+            Application.Run(flush)
+        End Using
     End Sub
 
     Private Shared Sub SetShared(ByVal type As Type, ByVal name As String, ByVal value As Object)
@@ -91,7 +98,7 @@ Public Class DialogWatcher
 
     Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 If Answers.Count > 0 Then
                     ' The modal loop ends with the form's DialogResult, which MessageBox.Show returns.
