@@ -359,13 +359,21 @@ Public Class ProductTests
     ''' <summary>Kills the Chemical.exe that the screen started (as closing it would) and waits for Product to see it end.</summary>
     Private Shared Function EndChemical(ByVal args As String) As Boolean
         Dim found As Boolean = False
-        For Each pid In IO.Directory.GetDirectories("/proc").Select(Function(d) IO.Path.GetFileName(d)).Where(Function(d) IsNumeric(d))
-            If IO.File.Exists("/proc/" & pid & "/cmdline") AndAlso IO.File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " ").Contains("Chemical.exe " & args) Then
-                Process.GetProcessById(CInt(pid)).Kill()
-                found = True
-            End If
-        Next
         Dim until = Date.Now.AddSeconds(10)
+        While Not found AndAlso Date.Now < until
+            For Each pid In IO.Directory.GetDirectories("/proc").Select(Function(d) IO.Path.GetFileName(d)).Where(Function(d) IsNumeric(d))
+                Try
+                    If IO.File.ReadAllText("/proc/" & pid & "/cmdline").Replace(ChrW(0), " ").Contains("Chemical.exe " & args) Then
+                        Process.GetProcessById(CInt(pid)).Kill()
+                        found = True
+                    End If
+                Catch ex As Exception
+                    ' The process ended while it was read.
+                End Try
+            Next
+            If Not found Then Threading.Thread.Sleep(100)
+        End While
+        until = Date.Now.AddSeconds(10)
         While Date.Now < until
             Threading.Thread.Sleep(100)
             Pump()
