@@ -463,6 +463,46 @@ Public Class ChemicalTests
         Assert.AreEqual(1, Grid(f).RowCount)
         Assert.AreNotEqual(0, Count("SELECT COUNT(*) FROM BST_GHS_MST"))
     End Sub
+
+    ''' <summary>After a search, Clear puts the match kind back on its first choice, partial match: a part of the name finds the substance again.</summary>
+    <Test, Timeout(120000)>
+    Public Sub Clear_puts_the_match_kind_back_on_partial_match()
+        Dim f = StartCca001()
+        AddSubstance(f, "64-17-5", "Ethanol")
+        Search(f, "", "thanol")
+        Click(f, "btnClear")
+        Search(f, "", "thanol")
+        Assert.AreEqual(1, Grid(f).RowCount)
+    End Sub
+
+    ''' <summary>
+    ''' CCA003 Entry asks for organ rows only where a STOT combo holds a category that organ rows carry: single
+    ''' exposure "classified" (35) without organs gives W0210 alone; as not classified (32) the substance is saved
+    ''' with no organ row.
+    ''' </summary>
+    <Test, Timeout(120000)>
+    Public Sub Entry_asks_for_organs_only_for_a_classified_STOT()
+        Dim f = StartCca001()
+        Click(f, "btnAdd")
+        Dim c2 = Screen("CCA002")
+        Ctl(Of TextBox)(c2, "txtCasSikibetuNum").Text = "64-17-5"
+        Ctl(Of TextBox)(c2, "txtChemicalName").Text = "Ethanol"
+        Click(c2, "btnGhsBunrui")
+        Dim c3 = Screen("CCA003")
+        Ctl(Of ComboBox)(c3, "cmbInkaseiEkitai").SelectedValue = "12"
+        Ctl(Of ComboBox)(c3, "cmbTankaiBakuro").SelectedValue = "35"
+        Pump()
+        _watcher.Answers.Enqueue(DialogResult.Yes)
+        Click(c3, "btnEntry")
+        Assert.AreEqual(Msg("W", "0210"), _watcher.Messages.Last())
+        Assert.AreEqual(0, Count("SELECT COUNT(*) FROM BST_KHN_MST"))
+        Ctl(Of ComboBox)(c3, "cmbTankaiBakuro").SelectedValue = "32"
+        Pump()
+        _watcher.Answers.Enqueue(DialogResult.Yes)
+        Click(c3, "btnEntry")
+        Assert.AreEqual("12", TestSupport.Query("SELECT KBN_CD FROM BST_GHS_MST WHERE CLASS_CD = '106'").Rows(0)(0))
+        Assert.AreEqual(0, Count("SELECT COUNT(*) FROM BST_THZ_MST"))
+    End Sub
 #End Region
 
 

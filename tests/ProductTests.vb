@@ -308,6 +308,42 @@ Public Class ProductTests
         StringAssert.Contains("1", _watcher.Messages(0))
     End Sub
 
+    ''' <summary>
+    ''' After a search, Clear puts both combos back on their first choice: partial match finds "roduct", and the content condition
+    ''' is code 1, or less (Ethanol 12.5% ≤ 50 finds Product A).
+    ''' </summary>
+    <Test, Timeout(120000)>
+    Public Sub Clear_puts_the_match_kind_and_the_content_condition_back_on_their_first_choice()
+        TwoSubstances()
+        Dim f = SaveNew("Product A", {"12.5", "87.5"})
+        Search(f, "roduct")
+        Click(f, "btnClear")
+        CollectionAssert.AreEqual({"00000000001"}, Search(f, "roduct"))
+        Ctl(Of TextBox)(f, "txtCasSikibetuNum").Text = "64-17-5"
+        Ctl(Of TextBox)(f, "txtContain").Text = "50"
+        CollectionAssert.AreEqual({"00000000001"}, Search(f, ""))
+    End Sub
+
+    ''' <summary>
+    ''' Ethanol (flammable liquid Cat 2, no STOT data) and water, classified on PRD005: both STOT classes come out
+    ''' 34 with no organ rows, and "Label element" still reaches PRD006, whose Entry saves the product.
+    ''' </summary>
+    <Test, Timeout(120000)>
+    Public Sub A_product_without_STOT_hazard_reaches_the_label_and_is_saved()
+        TwoSubstances()
+        Dim p4 = AddToComposition("Product A", {"12.5", "87.5"})
+        Click(p4, "btnGhsJudgeResult")
+        Dim p5 = Screen("PRD005")
+        _watcher.Answers.Enqueue(DialogResult.Yes)
+        Click(p5, "btnBunruiZikkou")
+        Click(p5, "btnLabelElement")
+        Assert.IsTrue(Screen("PRD006").Visible)
+        _watcher.Answers.Enqueue(DialogResult.Yes)
+        Click(Screen("PRD006"), "btnEntry")
+        CollectionAssert.AreEqual({"34", "34"}, TestSupport.Query("SELECT KBN_CD FROM SIHN_GHS_MST WHERE BNRI_COUNTRY_CD = '1' AND CLASS_CD IN ('214', '215') ORDER BY CLASS_CD").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+        Assert.AreEqual(0, Rows("SIHN_THZ_MST"))
+    End Sub
+
     <Test, Timeout(120000)>
     Public Sub Update_replaces_the_product_under_its_number()
         TwoSubstances()

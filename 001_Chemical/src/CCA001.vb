@@ -36,7 +36,7 @@ Public Class CCA001
     ''' <summary>
     ''' 1 is the value GetSearchConditionType maps to bubun.
     ''' </summary>
-    Const SEARCHCONDITION_CLEAR As Integer = 1
+    Const SEARCHCONDITION_CLEAR As String = "1"
 
     ''' <summary>
     ''' DataGridView に表示する情報提供物質のリスト情報を保持する。

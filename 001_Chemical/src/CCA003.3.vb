@@ -350,10 +350,10 @@ Partial Public Class CCA003
     Private Function IsCmbThzErr(ByVal cmb As ComboBox, ByVal syutenCd As String, ByVal thKbn As String) As Boolean
 
         ' Combos outside GetComboList fall through to the function's end and return the Boolean
-        ' default False, so they never count as inconsistent. For listed combos the selected item
-        ' is not read; only the presence of gmnBstThzInfo rows for the source code and kind
-        ' decides the result.
-        If GetComboList.Where(Function(cb) cb Is cmb).Count > 0 Then
+        ' default False, so they never count as inconsistent. A listed combo holding "99", "32",
+        ' "33" or "34", categories that carry no organ rows, is consistent too; for any other
+        ' category the presence of gmnBstThzInfo rows for the source code and kind decides.
+        If GetComboList.Where(Function(cb) cb Is cmb).Count > 0 AndAlso Not {"99", "32", "33", "34"}.Contains(CStr(cmb.SelectedValue)) Then
 
             '必要データなし
             If ScreenParameter.GmnInfo.gmnBstThzInfo.Where(Function(tz) (tz.syutenCd = syutenCd AndAlso tz.thKbn = thKbn)).Count = 0 Then

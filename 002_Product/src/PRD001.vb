@@ -32,10 +32,10 @@ Public Partial Class PRD001
     Private Const LIST_DATA As String = "1"
 
     '検索条件クリア時の選択値
-    Private Const SEARCHCONDITION_CLEAR As Integer = 1
+    Private Const SEARCHCONDITION_CLEAR As String = "1"
 
     '含有量比クリア時の選択値
-    Private Const CONTAIN_CLEAR As Integer = 1
+    Private Const CONTAIN_CLEAR As String = "1"
 
 
     ''' <summary>

@@ -658,11 +658,12 @@ Partial Public Class PRD005
     ''' <remarks></remarks>
     Private Function IsThzInfoErr(ByVal bnriCountryCd As String, ByVal classCd As String, ByVal thKbn As String) As Boolean
 
-        ' Only stored entries for this country and class whose kbnCd is not "99" are checked, and
-        ' an entry without kbnCd is checked too. The first one lacking a THZ row with the same
-        ' country, class and thKbn makes the result True. No matching entry gives False.
+        ' Only stored entries for this country and class whose kbnCd is not "99", "32", "33" or
+        ' "34" are checked, and an entry without kbnCd is checked too. The first one lacking a THZ
+        ' row with the same country, class and thKbn makes the result True. No matching entry
+        ' gives False.
         For Each sgt As InfoInterface.GmnSihnGhsInfo.SihnGhsInfo In ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsInf.Where( _
-        Function(g) g.bnriCountry = bnriCountryCd AndAlso g.classCd = classCd AndAlso Not g.kbnCd = "99")
+        Function(g) g.bnriCountry = bnriCountryCd AndAlso g.classCd = classCd AndAlso Not {"99", "32", "33", "34"}.Contains(g.kbnCd))
 
             If ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsThzInf.Where( _
                 Function(tz) tz.bnriCountry = sgt.bnriCountry AndAlso _
@@ -687,9 +688,10 @@ Partial Public Class PRD005
     ''' <remarks></remarks>
     Private Function IsCmbThzErr(ByVal cmb As ComboBox, ByVal bnriCountryCd As String, ByVal thKbn As String) As Boolean
 
-        ' The combo counts only when it is one of GetComboControls and has a non-empty value; "99"
-        ' counts as a value here.
-        If GetComboControls.Where(Function(c) c Is cmb AndAlso Not IsNothing(c.SelectedValue) AndAlso Not c.SelectedValue = String.Empty).Count > 0 Then
+        ' The combo counts only when it is one of GetComboControls and holds a category other than
+        ' "99", "32", "33" and "34", which carry no organ rows.
+        If GetComboControls.Where(Function(c) c Is cmb AndAlso Not IsNothing(c.SelectedValue) AndAlso Not c.SelectedValue = String.Empty _
+                                  AndAlso Not {"99", "32", "33", "34"}.Contains(CStr(c.SelectedValue))).Count > 0 Then
             If ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsThzInf.Where(
                                                                                     Function(st) st.bnriCountry = bnriCountryCd AndAlso _
                                                                                                  st.classCd = GetGhsClassCd(_gmnList, cmb.Name) AndAlso _
