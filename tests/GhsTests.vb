@@ -65,7 +65,14 @@ Public Class GhsTests
 
     ''' <summary>GhsAssistance を両国で直接実行する</summary>
     Private Shared Function Classify(ParamArray parts() As String) As GmnSihnGhsInfo
+        Return ClassifyProduct(New GmnSihnInfo, Nothing, parts)
+    End Function
+
+    ''' <summary>基本情報 (物理的状態・引火点・初留点) と国連番号情報のある製品を両国で分類する</summary>
+    Private Shared Function ClassifyProduct(ByVal khn As GmnSihnInfo, ByVal unNo As SihnUnNoInfo, ParamArray parts() As String) As GmnSihnGhsInfo
         Dim info As New ProductGmnInfo
+        info.gmnSihnInfo = khn
+        info.gmnSihnUnNoInfo = unNo
         info.gmnSihnSsiInfo = New GmnSihnSsiInfo With {.soseiJoho = Sosei(parts)}
         info.gmnSihnGhsInfo = New GmnSihnGhsInfo
         Dim acc As New Common.DbAccess
@@ -172,8 +179,7 @@ Public Class GhsTests
             Dim combo = CType(prd005.Controls.Find("cmbBnriCountry", True)(0), ComboBox)
             Assert.AreEqual("1", CStr(combo.SelectedValue))
 
-            ' PRD005's label button stores the screen and fetches the phrases, then PRD006 shows them (its
-            ' STOT check stops a product whose STOT is not classified: see the report).
+            ' PRD005's label button stores the screen and fetches the phrases, then PRD006 shows them.
             Dim prd006 As New Product.PRD006
             prd006.SetEventStart()
             WithDb(Sub()
@@ -336,6 +342,60 @@ Public Class GhsTests
         Assert.AreEqual("17", Kbn(ghs, "2", "201"))
         Assert.AreEqual("32", Kbn(ghs, "1", "201"))
         StringAssert.Contains("not adopted by country 1: Cat 5 → Not classified", Basis(ghs, "1", "201"))
+    End Sub
+
+    ''' <summary>
+    ''' Flammable liquid from the liquid product's own data: FP 15 °C &lt; 23 and IBP 80 °C &gt; 35 → Cat 2 in both
+    ''' countries; FP 70 °C (60 &lt; FP ≤ 93) → Cat 4, which both adopt; without FP and IBP, UN 1993 packing group Ⅲ →
+    ''' Cat 3; with neither, or for a solid, not derivable (34) as before.
+    ''' </summary>
+    <Test, Timeout(60000)>
+    Public Sub Flammable_liquid_from_flash_point_and_boiling_point_else_packing_group()
+        Bst("00000000001", "201=15")
+        Dim liquid = Function(fp As String, ibp As String) New GmnSihnInfo With {.buturiJyotai = "2", .inkaTen = fp, .syoryuTen = ibp}
+        Dim ghs = ClassifyProduct(liquid("15", "80"), Nothing, "00000000001:100")
+        Assert.AreEqual("12", Kbn(ghs, "1", "106"))
+        Assert.AreEqual("12", Kbn(ghs, "2", "106"))
+        StringAssert.Contains("flash point 15 °C, initial boiling point 80 °C → Cat 2", Basis(ghs, "2", "106"))
+        Assert.AreEqual("16", Kbn(ClassifyProduct(liquid("70", "150"), Nothing, "00000000001:100"), "1", "106"))
+        Dim packingGroup As New SihnUnNoInfo With {.unNo = "1993", .youkiTokyu = "Ⅲ"}
+        ghs = ClassifyProduct(liquid("", ""), packingGroup, "00000000001:100")
+        Assert.AreEqual("15", Kbn(ghs, "2", "106"))
+        StringAssert.Contains("UN 1993 packing group Ⅲ → Cat 3", Basis(ghs, "2", "106"))
+        Assert.AreEqual("34", Kbn(ClassifyProduct(liquid("15", ""), Nothing, "00000000001:100"), "2", "106"))
+        Dim solid As New GmnSihnInfo With {.buturiJyotai = "3", .inkaTen = "15", .syoryuTen = "80"}
+        Assert.AreEqual("34", Kbn(ClassifyProduct(solid, packingGroup, "00000000001:100"), "2", "106"))
+    End Sub
+
+    ''' <summary>
+    ''' The gas rules only for a gas: LFL 5 / UFL 15 vol% at 100% → LFLmix 5 ≤ 13 → flammable gas Cat 1, and oxygen
+    ''' coefficient 1 × 100 = 100 &gt; 23.5 → oxidizing gas Cat 1; the same composition as a liquid → 34 for both.
+    ''' </summary>
+    <Test, Timeout(60000)>
+    Public Sub Gas_rules_apply_only_to_a_gas_product()
+        Bst("00000000001")
+        TestSupport.Query("UPDATE BST_KHN_MST SET KNEN_INKA_GAS_LOW = 5, KNEN_INKA_GAS_HIGH = 15, SANSO_TORYO_KEISU = 1")
+        Dim ghs = ClassifyProduct(New GmnSihnInfo With {.buturiJyotai = "1"}, Nothing, "00000000001:100")
+        Assert.AreEqual("8", Kbn(ghs, "2", "102"))
+        Assert.AreEqual("8", Kbn(ghs, "2", "104"))
+        ghs = ClassifyProduct(New GmnSihnInfo With {.buturiJyotai = "2"}, Nothing, "00000000001:100")
+        Assert.AreEqual("34", Kbn(ghs, "2", "102"))
+        Assert.AreEqual("34", Kbn(ghs, "2", "104"))
+    End Sub
+
+    ''' <summary>
+    ''' Category 1 (code 8) of carcinogenicity takes the cut-off of 1A/1B: 0.5% ≥ 0.1 → Cat 1 in both countries;
+    ''' 0.05% &lt; 0.1 → not classified.
+    ''' </summary>
+    <Test, Timeout(60000)>
+    Public Sub CMR_Category_1_takes_the_cut_off_of_1A_and_1B()
+        Bst("00000000001", "211=8")
+        Bst("00000000002", "211=32")
+        Dim ghs = Classify("00000000001:0.5", "00000000002:99.5")
+        Assert.AreEqual("8", Kbn(ghs, "1", "211"))
+        Assert.AreEqual("8", Kbn(ghs, "2", "211"))
+        ghs = Classify("00000000001:0.05", "00000000002:99.95")
+        Assert.AreEqual("32", Kbn(ghs, "2", "211"))
     End Sub
 #End Region
 

@@ -42,6 +42,12 @@ Public Class GhsManager
     ''' <summary>未知成分の補正を行う合計含有率 (%)</summary>
     Private Const UNKNOWN_LIMIT As Decimal = 10D
 
+    ''' <summary>引火性液体の引火点 (°C: below 23 Cat 1/2, to 60 Cat 3, to 93 Cat 4) と初留点 (Cat 1 at or below 35)</summary>
+    Private Const INKATEN_KBN2 As Decimal = 23D
+    Private Const INKATEN_KBN3 As Decimal = 60D
+    Private Const INKATEN_KBN4 As Decimal = 93D
+    Private Const SYORYUTEN_KBN1 As Decimal = 35D
+
 #End Region
 
 #Region "内部クラス"
@@ -129,6 +135,10 @@ Public Class GhsManager
     Private components As List(Of Component)
     ''' <summary>言語コード (gmnLangCd: "1" は根拠を日本語で書く)</summary>
     Private langCd As String
+    ''' <summary>製品基本情報 (physical state, flash point, initial boiling point)</summary>
+    Private product As GmnSihnInfo
+    ''' <summary>製品の国連番号情報 (packing group; Nothing when none is chosen)</summary>
+    Private unNo As SihnUnNoInfo
 #End Region
 
 #Region "公開メソッド"
@@ -164,6 +174,8 @@ Public Class GhsManager
 
             '設定XMLの読込
             langCd = gmnInfo.gmnLangCd
+            product = gmnInfo.gmnSihnInfo
+            unNo = gmnInfo.gmnSihnUnNoInfo
             blockConfig = ReadBlockConfig(blockConfigXml)
             zoukiSummary = ReadZoukiSummary(zoukiSummaryXml)
 
@@ -318,9 +330,11 @@ Public Class GhsManager
 
         Select Case classCd
             Case GHS_BNRI_INKASEI_GAS
-                judge = JudgeFlammableGas(country, classCd)
+                judge = If(product.buturiJyotai = BTRI_JTAI_KITAI, JudgeFlammableGas(country, classCd), NotDerivable())
             Case GHS_BNRI_SANKASEI_GAS
-                judge = JudgeOxidizingGas(classCd)
+                judge = If(product.buturiJyotai = BTRI_JTAI_KITAI, JudgeOxidizingGas(classCd), NotDerivable())
+            Case GHS_BNRI_INKASEI_EKITAI
+                judge = JudgeFlammableLiquid()
             Case GHS_BNRI_KEIKO, GHS_BNRI_KEIHI, GHS_BNRI_KYUNYU_GAS, GHS_BNRI_KYUNYU_JYOKI, GHS_BNRI_KYUNYU_FUNJIN_MIST
                 judge = JudgeAcuteToxicity(country, classCd)
             Case GHS_BNRI_HIFU_FUSHOKU
@@ -341,10 +355,7 @@ Public Class GhsManager
             Case GHS_BNRI_SUISEI_MANSEI
                 judge = JudgeAquatic(country, classCd, "NOEC_", "DOKUSEI_JYORITSU_CHOUKI")
             Case Else
-                '物理化学的危険性は成分から算出できない
-                judge = New JudgeResult
-                judge.KbnCd = CODE_KBN_CATEGORY_NO_DATA_AVAILABLE
-                judge.Basis = "Physical hazard: not derivable from the components' data (test data of the mixture needed)."
+                judge = NotDerivable()
         End Select
 
         'ビルディングブロック (a category the country does not adopt is replaced by REP_KBN_CD)
@@ -900,6 +911,47 @@ Public Class GhsManager
     End Function
 
     ''' <summary>
+    ''' 引火性液体 (the liquid product's flash point and initial boiling point, else its UN packing group)
+    ''' </summary>
+    ''' <remarks>
+    ''' FP &lt; 23 °C: IBP ≤ 35 °C Cat 1, else Cat 2; 23 ≤ FP ≤ 60 Cat 3; 60 &lt; FP ≤ 93 Cat 4; above
+    ''' 93 not classified. Without both values, packing group I/II/III gives Cat 1/2/3. Another
+    ''' physical state, or neither datum, is not derivable.
+    ''' </remarks>
+    Private Function JudgeFlammableLiquid() As JudgeResult
+        Dim judge As New JudgeResult
+        Dim fp As Decimal
+        Dim ibp As Decimal
+        Dim packingGroups As String() = {YOUKI_TOKYU_I, YOUKI_TOKYU_II, YOUKI_TOKYU_III}
+        Dim packingKbn As String() = {CODE_KBN_CATEGORY_1, CODE_KBN_CATEGORY_2, CODE_KBN_CATEGORY_3}
+
+        If product.buturiJyotai <> BTRI_JTAI_EKITAI Then
+            Return NotDerivable()
+        End If
+
+        If Decimal.TryParse(product.inkaTen, NumberStyles.Float, CultureInfo.InvariantCulture, fp) _
+           AndAlso Decimal.TryParse(product.syoryuTen, NumberStyles.Float, CultureInfo.InvariantCulture, ibp) Then
+            If fp < INKATEN_KBN2 Then
+                judge.KbnCd = If(ibp <= SYORYUTEN_KBN1, CODE_KBN_CATEGORY_1, CODE_KBN_CATEGORY_2)
+            ElseIf fp <= INKATEN_KBN3 Then
+                judge.KbnCd = CODE_KBN_CATEGORY_3
+            ElseIf fp <= INKATEN_KBN4 Then
+                judge.KbnCd = CODE_KBN_CATEGORY_4
+            Else
+                judge.KbnCd = CODE_KBN_CATEGORY_OUT_OF_CATEGORY
+            End If
+            judge.Basis = "Flammable liquid: flash point " & FormatValue(fp) & " °C, initial boiling point " & FormatValue(ibp) _
+                          & " °C → " & KbnLabel(judge.KbnCd) & "."
+        ElseIf unNo IsNot Nothing AndAlso Array.IndexOf(packingGroups, unNo.youkiTokyu) >= 0 Then
+            judge.KbnCd = packingKbn(Array.IndexOf(packingGroups, unNo.youkiTokyu))
+            judge.Basis = "Flammable liquid: UN " & unNo.unNo & " packing group " & unNo.youkiTokyu & " → " & KbnLabel(judge.KbnCd) & "."
+        Else
+            Return NotDerivable()
+        End If
+        Return judge
+    End Function
+
+    ''' <summary>
     ''' 酸化性ガス (Σ Ci × oxygen equivalence coefficient against SINEN_HANTEI_KBN_NUM)
     ''' </summary>
     ''' <remarks>An oxidizing gas component without its own coefficient takes DEFAULT_SANSO_KEISU.</remarks>
@@ -938,6 +990,16 @@ Public Class GhsManager
 #End Region
 
 #Region "判定補助"
+    ''' <summary>
+    ''' 物理化学的危険性は成分から算出できない (a physical class without applicable data)
+    ''' </summary>
+    Private Function NotDerivable() As JudgeResult
+        Dim judge As New JudgeResult
+        judge.KbnCd = CODE_KBN_CATEGORY_NO_DATA_AVAILABLE
+        judge.Basis = "Physical hazard: not derivable from the components' data (test data of the mixture needed)."
+        Return judge
+    End Function
+
     ''' <summary>
     ''' 区分なしの結果 (Not classified when a component has data for the class, else no data)
     ''' </summary>
@@ -1213,6 +1275,11 @@ Public Class GhsManager
         New String() {"viscosity not stored", "動粘性率は未登録"}, _
         New String() {"Chronic aquatic summation", "水生環境有害性 長期 加算法"}, _
         New String() {"Acute aquatic summation", "水生環境有害性 短期 加算法"}, _
+        New String() {"Flammable liquid", "引火性液体"}, _
+        New String() {"initial boiling point", "初留点"}, _
+        New String() {"flash point", "引火点"}, _
+        New String() {"packing group", "容器等級"}, _
+        New String() {"UN ", "国連番号 "}, _
         New String() {"Flammable gas: no component with flammable limits", "可燃性ガス: 燃焼範囲のある成分なし"}, _
         New String() {"Flammable gas (Le Chatelier)", "可燃性ガス（ルシャトリエ）"}, _
         New String() {"Oxidizing gas: no component with an oxygen equivalence coefficient", "酸化性ガス: 酸素等価係数のある成分なし"}, _
