@@ -9,32 +9,12 @@ Public Class ChemicalTests
 
     Private Shared ReadOnly Asm As Assembly = GetType(Chemical.Main).Assembly
     Private _watcher As DialogWatcher
-    ''' <summary>
-    ''' Mono's message box buttons carry no DialogResult, so the watcher's queued No falls back to
-    ''' the first button (Yes). While this is set, a faster timer answers the next box with "No".
-    ''' </summary>
-    Private _answerNo As Boolean
-    Private WithEvents _noTimer As New Timer With {.Interval = 30}
-
-    Private Sub NoTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _noTimer.Tick
-        If Not _answerNo Then Exit Sub
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
-                Dim no = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button()).FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.Text = "No")
-                If no IsNot Nothing Then
-                    _watcher.Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                    _answerNo = False
-                    no.PerformClick()
-                End If
-            End If
-        Next
-    End Sub
 
     ''' <summary>Clicks a button and answers the box it opens with No.</summary>
     Private Sub ClickNo(ByVal f As Form, ByVal name As String)
-        _answerNo = True
+        _watcher.Answers.Enqueue(DialogResult.No)
         Click(f, name)
-        Assert.IsFalse(_answerNo, "no box to answer")
+        Assert.AreEqual(0, _watcher.Answers.Count, "no box to answer")
     End Sub
 
 #Region "準備"
@@ -42,14 +22,11 @@ Public Class ChemicalTests
     Public Sub SetUp()
         TestSupport.NewDatabase()
         _watcher = New DialogWatcher()
-        _noTimer.Start()
     End Sub
 
     <TearDown>
     Public Sub TearDown()
         _watcher.Dispose()
-        _noTimer.Stop()
-        _answerNo = False
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             SetProp(f, "AutoFormClose", True)
             f.Close()
