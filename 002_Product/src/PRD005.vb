@@ -157,6 +157,9 @@ Partial Public Class PRD005
     ''' <summary>Tabページ</summary>
     Private Const TAB_PAGE As String = "0"
 
+    ''' <summary>標的臓器を持たない区分 (not entered, not classified, not applicable, no data)</summary>
+    Private Shared ReadOnly NO_ORGAN_KBN As String() = {"99", "32", "33", "34"}
+
 #End Region
 
 #Region "変数"

@@ -663,7 +663,7 @@ Partial Public Class PRD005
         ' row with the same country, class and thKbn makes the result True. No matching entry
         ' gives False.
         For Each sgt As InfoInterface.GmnSihnGhsInfo.SihnGhsInfo In ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsInf.Where( _
-        Function(g) g.bnriCountry = bnriCountryCd AndAlso g.classCd = classCd AndAlso Not {"99", "32", "33", "34"}.Contains(g.kbnCd))
+        Function(g) g.bnriCountry = bnriCountryCd AndAlso g.classCd = classCd AndAlso Not NO_ORGAN_KBN.Contains(g.kbnCd))
 
             If ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsThzInf.Where( _
                 Function(tz) tz.bnriCountry = sgt.bnriCountry AndAlso _
@@ -691,7 +691,7 @@ Partial Public Class PRD005
         ' The combo counts only when it is one of GetComboControls and holds a category other than
         ' "99", "32", "33" and "34", which carry no organ rows.
         If GetComboControls.Where(Function(c) c Is cmb AndAlso Not IsNothing(c.SelectedValue) AndAlso Not c.SelectedValue = String.Empty _
-                                  AndAlso Not {"99", "32", "33", "34"}.Contains(CStr(c.SelectedValue))).Count > 0 Then
+                                  AndAlso Not NO_ORGAN_KBN.Contains(CStr(c.SelectedValue))).Count > 0 Then
             If ScreenParameter.GmnInfo.gmnSihnGhsInfo.ghsThzInf.Where(
                                                                                     Function(st) st.bnriCountry = bnriCountryCd AndAlso _
                                                                                                  st.classCd = GetGhsClassCd(_gmnList, cmb.Name) AndAlso _

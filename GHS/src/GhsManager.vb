@@ -922,8 +922,11 @@ Public Class GhsManager
         Dim judge As New JudgeResult
         Dim fp As Decimal
         Dim ibp As Decimal
-        Dim packingGroups As String() = {YOUKI_TOKYU_I, YOUKI_TOKYU_II, YOUKI_TOKYU_III}
         Dim packingKbn As String() = {CODE_KBN_CATEGORY_1, CODE_KBN_CATEGORY_2, CODE_KBN_CATEGORY_3}
+        Dim packing As Integer = -1
+        If unNo IsNot Nothing Then
+            packing = Array.IndexOf({YOUKI_TOKYU_I, YOUKI_TOKYU_II, YOUKI_TOKYU_III}, unNo.youkiTokyu)
+        End If
 
         If product.buturiJyotai <> BTRI_JTAI_EKITAI Then
             Return NotDerivable()
@@ -942,8 +945,8 @@ Public Class GhsManager
             End If
             judge.Basis = "Flammable liquid: flash point " & FormatValue(fp) & " °C, initial boiling point " & FormatValue(ibp) _
                           & " °C → " & KbnLabel(judge.KbnCd) & "."
-        ElseIf unNo IsNot Nothing AndAlso Array.IndexOf(packingGroups, unNo.youkiTokyu) >= 0 Then
-            judge.KbnCd = packingKbn(Array.IndexOf(packingGroups, unNo.youkiTokyu))
+        ElseIf packing >= 0 Then
+            judge.KbnCd = packingKbn(packing)
             judge.Basis = "Flammable liquid: UN " & unNo.unNo & " packing group " & unNo.youkiTokyu & " → " & KbnLabel(judge.KbnCd) & "."
         Else
             Return NotDerivable()
