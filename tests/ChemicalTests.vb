@@ -414,7 +414,8 @@ Public Class ChemicalTests
             Assert.IsTrue(c2.Visible)
         Next
         CollectionAssert.AreEqual({Msg("W", "0011") & vbCrLf & Msg("W", "0199"), Msg("W", "0242"), Msg("W", "0194")}, _watcher.Messages.Skip(_watcher.Messages.Count - 3))
-        ' A CAS number that another substance holds asks I0030; No stays, Yes goes on.
+        ' A CAS number that another substance holds asks I0030; No stays, Yes goes on. A pH of 0 is in range.
+        Ctl(Of TextBox)(c2, "txtPh").Text = "0"
         Ctl(Of TextBox)(c2, "txtGasSaidaiNoudo").Text = ""
         Ctl(Of TextBox)(c2, "txtGasSaisyouNoudo").Text = ""
         cas.Text = "64-17-5"

@@ -822,7 +822,7 @@ Public Class CCA002
             'PHチェック
             If Not (BoolArray) Then
                 If dataCheckCls.IsNotEmpty(Me.txtPh.Text) Then
-                    If Not (CDbl(txtPh.Text) > 0 And CDbl(txtPh.Text) <= 14) Then
+                    If Not (CDbl(txtPh.Text) >= 0 And CDbl(txtPh.Text) <= 14) Then
                         'エラー(0～14の範囲内で入力してください。)
                         msg = msgMngr.GetMessage("W", "0242", ScreenParameter.LangCode)
                         msgArray.Add(msg)
