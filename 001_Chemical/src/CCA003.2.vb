@@ -130,6 +130,7 @@ Partial Public Class CCA003
             End If
         Catch ex As Exception
             ' The exception is rethrown after the rollback, so the caller sees the failure.
+            Call Me.SetEventEnd()
             ScreenParameter.DbAcc.Rollback()
             Throw
         Finally
