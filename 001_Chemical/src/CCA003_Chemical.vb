@@ -937,6 +937,9 @@ Partial Public Class CCA003
         ' Only the first row for the current source is shown. Rows for other sources are kept in
         ' gmnBstDksiInfo.
         Dim dksiInfo As InfoInterface.BstDksiInfo = ListManager.GetFirstListData(dksiList.Where(Function(dks) dks.syutenCd = gmnSyutenCd))
+        If dksiInfo Is Nothing Then
+            dksiInfo = New InfoInterface.BstDksiInfo
+        End If
         Dim cmPlc As New GmnControlManager()
         txtKeikou.Text = dksiInfo.kyuseiDokuseKeiko
         txtKeihi.Text = dksiInfo.kyuseiDokuseKeihi
