@@ -349,7 +349,7 @@ Public Class CCA007
 
         Call LogOutPut.ProcStartWrtLog()
 
-        ' IsLangSet makes the headers, the doLoad call and the counts run once per instance. Later
+        ' IsLangSet makes the headers and the doLoad call run once per instance. Later
         ' calls to reflectionGmn skip this block.
         If Me.IsLangSet = False Then
             '画面名称設定処理
@@ -370,14 +370,14 @@ Public Class CCA007
             '検索処理
             Call doLoad()
 
-            '取込件数の設定
-            Me.lblNorNum.Text = CStr(CDec(_importOkCount))
-            ' CDec throws on an empty or non-numeric count string. A value such as "0012" is shown
-            ' as "12".
-            Me.lblErrNum.Text = CStr(CDec(_importNgCount))
-
             Me.IsLangSet = True
         End If
+
+        '取込件数の設定
+        Me.lblNorNum.Text = CStr(CDec(_importOkCount))
+        ' CDec throws on an empty or non-numeric count string. A value such as "0012" is shown
+        ' as "12".
+        Me.lblErrNum.Text = CStr(CDec(_importNgCount))
 
         Call LogOutPut.ProcEndWrtLog()
 
@@ -421,9 +421,11 @@ Public Class CCA007
     Private Sub reflectionGmnMode()
         Call LogOutPut.ProcStartWrtLog()
         ' ImportChkErrList must not be Nothing here. An empty list disables the error button, and
-        ' this code never enables it again.
+        ' a non-empty list enables it.
         If _importChkErrList.Count < 1 Then
             btnError.Enabled = False
+        Else
+            btnError.Enabled = True
         End If
         Call LogOutPut.ProcEndWrtLog()
     End Sub
