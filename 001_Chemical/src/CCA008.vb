@@ -52,6 +52,7 @@ Public Class CCA008
             ' The help file opens with the application Windows associates with its path.
             System.Diagnostics.Process.Start(strPRJT)
         Catch ex As Exception
+            Call SetEventEnd()
             Throw
         End Try
         Call LogOutPut.ProcEndWrtLog()
