@@ -563,6 +563,10 @@ Public Class ChemicalInsert
         sql.Append("  , @UPD_DATE ")
         sql.Append(") ")
 
+        If Me.TargetTableMode = TargetTable.Temporary Then
+            sql.Replace("BST_DKSI_MST", "BST_DKSI_TBL")
+        End If
+
         Dim paramList As New List(Of DbAccParameter)
 
         ' The parameters match the list overload one for one. Keep both in step when a column is
