@@ -725,7 +725,7 @@ Module ChemicalModule
         ' Multi-line remarks are split at CRLF and each line becomes its own tab-separated field,
         ' so the record still ends with exactly one line break. For example, "a" CRLF "b" is
         ' written as "a", tab, "b", CRLF.
-        If bikou.IndexOf(vbNewLine) > 0 Then
+        If bikou.IndexOf(vbNewLine) >= 0 Then
             bikouCnt = 0
             bikouArr = Split(bikou, vbNewLine)
             For Each bikouSingleLine In bikouArr
@@ -923,7 +923,7 @@ Module ChemicalModule
                 Call writeElementTsv(sr, tsvChemiBnri.bunruiKekka, True)
 
                 bikou = tsvChemiBnri.konkyoNaiyo
-                If bikou.IndexOf(vbNewLine) > 0 Then
+                If bikou.IndexOf(vbNewLine) >= 0 Then
                     bikouCnt = 0
                     bikouArr = Split(bikou, vbNewLine)
                     For Each bikouSingleLine In bikouArr
