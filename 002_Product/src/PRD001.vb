@@ -920,13 +920,17 @@ Public Partial Class PRD001
             If Controller.MessageDialogControl.ShowYesNoInformation(msgMng.GetMessage("I", "0018", ScreenParameter.LangCode)) = DialogResult.Yes Then
                 For Each dr As DataRow In selectRows
                     ProductModule.DeleteProduct(GetSihnInfo(dr).prodNo)
-                    dt.Rows.Remove(dr)
                 Next
+            Else
+                selectRows.Clear()
             End If
 
             ' This also commits when the user answers No, because nothing was changed then. Rows
-            ' are removed from the table only after their DeleteProduct call returns.
+            ' are removed from the table only after the commit succeeds.
             ScreenParameter.DbAcc.Commit()
+            For Each dr As DataRow In selectRows
+                dt.Rows.Remove(dr)
+            Next
             SetActiveControl()
 
         Catch ex As Exception
