@@ -47,7 +47,7 @@ Partial Public Class PRD005
             dr.Item("SYUTEN_NAME") = record.SyutenName
 
             ' A converted rate above zero means the converted value applies, not the raw content.
-            If CDec(record.KanzanRitu) > 0 Then
+            If gmnText = "1" OrElse CDec(record.KanzanRitu) > 0 Then
                 gmnText = "1"
             Else
                 gmnText = "0"
@@ -57,7 +57,7 @@ Partial Public Class PRD005
         Next
 
 
-        ' Each row overwrites gmnText, so only the last record's converted rate picks the column;
+        ' Once any record has a converted rate above zero, gmnText stays "1" and picks the column;
         ' an empty list leaves "0" and shows the content column.
         If gmnText = "1" Then
             ' Columns are picked by position, so reordering the grid's columns changes which ones
