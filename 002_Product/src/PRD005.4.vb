@@ -595,6 +595,11 @@ Partial Public Class PRD005
 
         Try
 
+            Dim exitedApp As Process = TryCast(sender, Process)
+            If exitedApp IsNot Nothing Then
+                RemoveHandler exitedApp.Exited, AddressOf CloseChemicalApp
+                exitedApp.Dispose()
+            End If
             ' Controls are enabled first, and then reflectionGmnMode disables again whatever the
             ' current mode does not allow. In the reverse order the mode restrictions would be
             ' lost.
