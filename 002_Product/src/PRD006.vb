@@ -398,7 +398,7 @@ Public Class PRD006
 
             ' CDec throws on a KanzanRitu value it cannot convert, and that aborts the whole
             ' redraw.
-            If CDec(row.KanzanRitu) > 0 Then
+            If CDec(row.KanzanRitu) > 0 OrElse kanzani_Hyouji = "1" Then
                 kanzani_Hyouji = "1"
             Else
                 kanzani_Hyouji = "0"
@@ -413,7 +413,9 @@ Public Class PRD006
         ' hidden.
         If kanzani_Hyouji = "1" Then
             Me.dgvComponent.Columns(3).Visible = False
+            Me.dgvComponent.Columns(4).Visible = True
         Else
+            Me.dgvComponent.Columns(3).Visible = True
             Me.dgvComponent.Columns(4).Visible = False
         End If
 
@@ -1081,7 +1083,7 @@ Public Class PRD006
         Me.securityMeasuresCode.DataPropertyName = "PhraseCd"
         Me.securityMeasuresPhrase.DataPropertyName = "PhraseName"
 
-        Me.dgvHazards.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
+        Me.dgvSecurityMeasures.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
 
     End Sub
 
@@ -1098,7 +1100,7 @@ Public Class PRD006
         Me.firstAidMeasuresCode.DataPropertyName = "PhraseCd"
         Me.firstAidMeasuresPhrase.DataPropertyName = "PhraseName"
 
-        Me.dgvHazards.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
+        Me.dgvFirstAidMeasures.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
 
     End Sub
 
@@ -1115,7 +1117,7 @@ Public Class PRD006
         Me.storageCode.DataPropertyName = "PhraseCd"
         Me.storagePhrase.DataPropertyName = "PhraseName"
 
-        Me.dgvHazards.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
+        Me.dgvStorage.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
 
     End Sub
 
@@ -1132,7 +1134,7 @@ Public Class PRD006
         Me.destructionCode.DataPropertyName = "PhraseCd"
         Me.destructionPhrase.DataPropertyName = "PhraseName"
 
-        Me.dgvHazards.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
+        Me.dgvDestruction.DataSource = New BindingSource(New List(Of PhraseBindData), String.Empty)
 
     End Sub
 #End Region
@@ -1227,6 +1229,7 @@ Public Class PRD006
             End If
 
         Catch ex As Exception
+            Me.SetEventEnd()
             'エラー時は呼び出し元に自身の呼び出しも含めて、制御を戻す
             Throw
         Finally
@@ -1322,6 +1325,7 @@ Public Class PRD006
             End If
 
         Catch ex As Exception
+            Me.SetEventEnd()
             ScreenParameter.DbAcc.Rollback()
             'エラー時は呼び出し元に自身の呼び出しも含めて、制御を戻す
             Throw
@@ -1405,6 +1409,7 @@ Public Class PRD006
             PRD001.CloseGmn()
 
         Catch ex As Exception
+            Me.SetEventEnd()
             'エラー時はロールバック処理
             ScreenParameter.DbAcc.Rollback()
             'エラー時は呼び出し元に自身の呼び出しも含めて、制御を戻す
@@ -1457,6 +1462,7 @@ Public Class PRD006
             Process.Start(GidPath)
             'ファイル読み込み失敗した場合
         Catch ex As Exception
+            Me.SetEventEnd()
             Throw
         End Try
 
@@ -1485,7 +1491,7 @@ Public Class PRD006
 
         Try
             ' The combo is disabled while the rows are rebuilt, so a second change cannot start
-            ' mid-update. It is enabled again only on the success path.
+            ' mid-update. It is enabled again after the update, and also when the update fails.
             Dim sendControl As ComboBox  'イベントの発生したコントロール
             ScreenParameter.DbAcc = New DbAccess
             '操作しているコンボボックスの取得
@@ -1511,6 +1517,8 @@ Public Class PRD006
             Me.ActiveControl = Me.tbcHazards
 
         Catch ex As Exception
+            CType(sender, System.Windows.Forms.ComboBox).Enabled = True
+            Me.SetEventEnd()
             'エラー時は呼び出し元に自身の呼び出しも含めて、制御を戻す
             Throw
 
@@ -1571,6 +1579,8 @@ Public Class PRD006
             Me.ActiveControl = Me.tbcHazards
 
         Catch ex As Exception
+            CType(sender, System.Windows.Forms.ComboBox).Enabled = True
+            Me.SetEventEnd()
             'エラー時は呼び出し元に自身の呼び出しも含めて、制御を戻す
             Throw
 
