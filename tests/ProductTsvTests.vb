@@ -294,7 +294,7 @@ Public Class ProductTsvTests
         Dim file = WriteTsv("bad.tsv", "'1.0",
             "P	1	1		'U1	Good	Japan (JIS Z 7252)", "S	1	1	'00000000001		Ethanol	50	Company data",
             "P	1	1		'U2	Bad substance	Japan (JIS Z 7252)", "S	1	1	'00000000009		Nothing	abc	Company data",
-            "P	1	1		'U3		Japan (JIS Z 7252)", "P	2	1	99	Solid	x", "S	1	1	'00000000002		Water	10	Nowhere")
+            "P	1	1		'U3		Japan (JIS Z 7252)", "P	2	1	99	Plasma	x", "S	1	1	'00000000002		Water	10	Nowhere")
         Dim prd001 = StartPrd001()
         Dim prd010 = Import(prd001, file)
         Assert.AreEqual("1", Ctl(Of Label)(prd010, "lblNorNum").Text)
@@ -310,7 +310,7 @@ Public Class ProductTsvTests
         Assert.AreEqual({Msg("I", "0023"), "bad.tsv", "---------------"}, {log(0), log(2), log(3)})
         CollectionAssert.AreEqual({"[2].[*00000000002]	" & Msg("W", "0150"), "[2].[*00000000002]	" & Msg("W", "0147"),
                                    "[2].[*00000000002].[00000000009:Company data]	" & Msg("W", "9003"),
-                                   "[3].[*00000000003]	" & Msg("W", "0132"), "[3].[*00000000003]	" & Msg("W", "0135"),
+                                   "[3].[*00000000003]	" & Msg("W", "0132"), "[3].[*00000000003]	" & Msg("W", "0135"), "[3].[*00000000003]	" & Msg("W", "0075"),
                                    "[3].[*00000000003]	" & Msg("W", "0138"), "[3].[*00000000003]	" & Msg("W", "0084")}, log.Skip(4))
     End Sub
 #End Region

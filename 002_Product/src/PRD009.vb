@@ -227,11 +227,6 @@ Public Class PRD009
                 If line.Count > 8 Then
                     tsv.tsvShnKhnInfo.donenseiritu = line.Item(8).ToString
                 End If
-                'DB保持値に変換(物理状態) 
-                If tsv.tsvShnKhnInfo.burijyotai <> String.Empty Then
-                    ' A state name not found in code category 1 becomes an empty string.
-                    tsv.tsvShnKhnInfo.burijyotai = cnvBtrjotaiGtoC(tsv.tsvShnKhnInfo.burijyotai)
-                End If
             End If
 
             If prodWork = "P-3-1" Then      '「備考」
@@ -404,9 +399,13 @@ Public Class PRD009
                     End If
                 End If
                 If .burijyotai <> String.Empty Then
-                    If .burijyotai = String.Empty Then
+                    ' A state name not found in code category 1 is an error.
+                    If cnvBtrjotaiGtoC(.burijyotai) = String.Empty Then
                         importErrLog(msgText, "W", "0075", ImportChkErrList)
                         prodWork = "ERR"
+                    Else
+                        'DB保持値に変換(物理状態)
+                        .burijyotai = cnvBtrjotaiGtoC(.burijyotai)
                     End If
                 End If
                 If .inkaten <> String.Empty Then
