@@ -433,6 +433,7 @@ Public Class PRD010
 
             Catch ex As Exception
 
+                SetEventEnd()
                 Throw
 
             End Try
@@ -516,7 +517,7 @@ Public Class PRD010
                 'SQL接続
                 ScreenParameter.DbAcc.SqlConnect()
 
-                Dim SaveFileDialog1 As New System.Windows.Forms.SaveFileDialog()
+                Using SaveFileDialog1 As New System.Windows.Forms.SaveFileDialog()
 
                 'デフォルトのファイル名
                 SaveFileDialog1.FileName = CONST_DEFAULT_FILE_NAME
@@ -570,10 +571,12 @@ Public Class PRD010
                     'TSVファイル出力処理
                     outptListDataToTxt(Me._importChkErrList, SaveFileDialog1.FileName)
                 End If
+                End Using
 
             Catch ex As Exception
 
                 ' The Finally block below still closes the connection when this rethrows.
+                SetEventEnd()
                 Throw
 
             Finally
@@ -620,9 +623,10 @@ Public Class PRD010
 
             '失敗のリストの数によって、Errorボタンが無効する
             If (_importChkErrList.Count < 1) Then
-                ' ImportChkErrList must not be Nothing here. Nothing in this class enables the
-                ' button again.
+                ' ImportChkErrList must not be Nothing here.
                 btnError.Enabled = False
+            Else
+                btnError.Enabled = True
             End If
 
         Catch ex As Exception
