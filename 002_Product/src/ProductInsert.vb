@@ -548,7 +548,7 @@ Public Class ProductInsert
 
             param = New List(Of DbAccParameter)
             setParameter(param, "@PROD_NO", prodNo, DbAccParameter.DbColumnType.NVarChar)
-            setParameter(param, "@BNRI_COUNTRY_CD", ParseInteger(data.bnriCountryCd), NVarCharColumn)
+            setParameter(param, "@BNRI_COUNTRY_CD", data.bnriCountryCd, NVarCharColumn)
             setParameter(param, "@TH_KBN", ParseInteger(data.thKbn), IntColumn)
             setParameter(param, "@RENBAN", ParseInteger(data.renban), IntColumn)
             setParameter(param, "@KBN_CD", ParsText(data.kbnCd), NVarCharColumn)
