@@ -588,7 +588,7 @@ Module ProductModule
             bnriCountry.BnriCountryCd = item.Code
 
             '注意レベル
-            attentionLevel = GetAttentionLevel(ScreenParameter.GmnInfo.gmnSihnLabelInfo.sihnLabelCommonInf, item.Code)
+            attentionLevel = GetAttentionLevel(commonList, item.Code)
 
             If attentionLevel = String.Empty Then
                 resultLevel = defaultLevel
