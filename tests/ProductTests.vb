@@ -288,6 +288,7 @@ Public Class ProductTests
         CType(Ctl(Of DataGridView)(p4, "dgvSoseiList").DataSource, DataTable).Rows(0).Delete()
         SaveFromPrd004(p4, True)
         Ctl(Of TextBox)(f, "txtCasSikibetuNum").Text = "64-17-5"
+        Ctl(Of TextBox)(f, "txtContain").Text = "12.5"
         CollectionAssert.AreEqual({"00000000001"}, Search(f, ""))
         Ctl(Of TextBox)(f, "txtCasSikibetuNum").Text = "7732-18-5"
         Ctl(Of TextBox)(f, "txtContain").Text = "90"

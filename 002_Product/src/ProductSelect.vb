@@ -334,7 +334,7 @@ Public Class ProductSelect
             sql.Append("    AND ISNULL(name.PROD_NAME, '') LIKE @PROD_NAME ")
             sql.Append(") ")
             sql.Append("SELECT ")
-            sql.Append("  COUNT(sihn.PROD_NO) AS PROD_COUNT ")
+            sql.Append("  COUNT(DISTINCT sihn.PROD_NO) AS PROD_COUNT ")
             sql.Append("FROM ")
             sql.Append("  sihn ")
 
@@ -403,7 +403,7 @@ Public Class ProductSelect
             If key.Contain <> String.Empty Then
                 ' Contain must be numeric text, or Decimal.Parse throws a FormatException that
                 ' reaches the caller. Parsing follows the current culture.
-                setParameter(param, "@GANYU_RITU", Decimal.Parse(key.Contain), DbAccParameter.DbColumnType.Bigint)
+                setParameter(param, "@GANYU_RITU", Decimal.Parse(key.Contain), DbAccParameter.DbColumnType.DecimalType)
             End If
 
             reader = ScreenParameter.DbAcc.ExecuteSelectRead(sql.ToString, param).GetEnumerator
@@ -569,7 +569,7 @@ Public Class ProductSelect
         '含有率のパラメータ
         If key.Contain <> String.Empty Then
             ' Decimal.Parse throws on non-numeric Contain; the exception is not caught here.
-            setParameter(param, "@GANYU_RITU", Decimal.Parse(key.Contain), DbAccParameter.DbColumnType.Bigint)
+            setParameter(param, "@GANYU_RITU", Decimal.Parse(key.Contain), DbAccParameter.DbColumnType.DecimalType)
         End If
 
         ' Columns are PROD_NO, USER_NO and PROD_NAME in product number order. USER_NO and
@@ -1485,8 +1485,7 @@ Public Class ProductSelect
             sql = New StringBuilder()
             sql.Append("SELECT ")
             ' RENBAN counts from 1 in CAS_NO order, and a NULL CAS_NO sorts first in SQL Server.
-            ' The outer query has no ORDER BY, so the numbering does not fix the order in which
-            ' rows are read.
+            ' The outer query orders by RENBAN, so rows are read in numbering order.
             sql.Append("  ROW_NUMBER() OVER (ORDER BY BSKHN.CAS_NO) AS RENBAN ")
             sql.Append("  , SESSI.BST_NO ")
             sql.Append("  , BSKHN.CAS_NO ")
@@ -1505,6 +1504,8 @@ Public Class ProductSelect
             sql.Append(" AND SYTNAM.LANG_CD = @LANG_CD ")
             sql.Append("WHERE ")
             sql.Append(" SESSI.PROD_NO = @PROD_NO ")
+            sql.Append("ORDER BY ")
+            sql.Append("  RENBAN ")
 
             'パラメータの設定
             param = New List(Of DbAccParameter)()
