@@ -1,4 +1,0 @@
-Partial Public Class PRD005
-    Inherits Controller.Task
-
-End Class
