@@ -339,7 +339,9 @@ Public Class ChemicalTests
                               End If
                           End Sub
         Chemical.Main.Main(New String() {"CHEMICAL_MULTIPLE_INS_MODE"})
+        ' A second start is a new process: nothing is running, so the event guard is released too.
         SetProp(f, "IsApplicationExit", False)
+        Application.RaiseIdle(EventArgs.Empty)
         Chemical.Main.Main(New String() {"CHEMICAL_MULTIPLE_PRE_MODE", "00000000001", "1"})
         CollectionAssert.AreEqual({"multipleInsertMode::False", "multiplePreviewMode:Ethanol:True"}, seen)
     End Sub
