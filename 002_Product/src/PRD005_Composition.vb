@@ -47,10 +47,8 @@ Partial Public Class PRD005
             dr.Item("SYUTEN_NAME") = record.SyutenName
 
             ' A converted rate above zero means the converted value applies, not the raw content.
-            If gmnText = "1" OrElse CDec(record.KanzanRitu) > 0 Then
+            If CDec(record.KanzanRitu) > 0 Then
                 gmnText = "1"
-            Else
-                gmnText = "0"
             End If
             soseiItiranDataTable.Rows.Add(dr)
 

@@ -398,10 +398,8 @@ Public Class PRD006
 
             ' CDec throws on a KanzanRitu value it cannot convert, and that aborts the whole
             ' redraw.
-            If CDec(row.KanzanRitu) > 0 OrElse kanzani_Hyouji = "1" Then
+            If CDec(row.KanzanRitu) > 0 Then
                 kanzani_Hyouji = "1"
-            Else
-                kanzani_Hyouji = "0"
             End If
 
             dt.Rows.Add(dr)

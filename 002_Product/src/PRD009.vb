@@ -400,12 +400,13 @@ Public Class PRD009
                 End If
                 If .burijyotai <> String.Empty Then
                     ' A state name not found in code category 1 is an error.
-                    If cnvBtrjotaiGtoC(.burijyotai) = String.Empty Then
+                    Dim burijyotaiCd As String = cnvBtrjotaiGtoC(.burijyotai)
+                    If burijyotaiCd = String.Empty Then
                         importErrLog(msgText, "W", "0075", ImportChkErrList)
                         prodWork = "ERR"
                     Else
                         'DB保持値に変換(物理状態)
-                        .burijyotai = cnvBtrjotaiGtoC(.burijyotai)
+                        .burijyotai = burijyotaiCd
                     End If
                 End If
                 If .inkaten <> String.Empty Then
