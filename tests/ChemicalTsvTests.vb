@@ -317,7 +317,8 @@ Public Class ChemicalTsvTests
             "P	1	1		'7440-44-0	Carbon", "P	4	1	Someone else",
             "P	1	1	'00000000077	'7664-93-9	Sulfuric acid", "P	4	1	Company data",
             "P	1	1		'7647-01-0	Hydrogen chloride", "P	4	1	Company data", stot & "Category 3", organ & "Category 3	Liver	Oral")
-        Dim cca007 = Import(StartCca001(), file)
+        Dim cca001 = StartCca001()
+        Dim cca007 = Import(cca001, file)
         Assert.AreEqual({"1", "6"}, {Ctl(Of Label)(cca007, "lblNorNum").Text, Ctl(Of Label)(cca007, "lblErrNum").Text})
         CollectionAssert.AreEqual({
             "[2].[*00000000002].[106]	" & Msg("W", "0112"),
@@ -330,6 +331,14 @@ Public Class ChemicalTsvTests
             "[6].[00000000077]	" & Msg("W", "0208"),
             "[7].[*00000000006]	" & Msg("W", "0231")}, Errors(cca007))
         Assert.AreEqual({"00000000001"}, TestSupport.Query("SELECT BST_NO FROM BST_KHN_MST").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+
+        ' One substance of two sources: the faulty source is refused alone.
+        Click(cca007, "btnCancel")
+        cca007 = Import(cca001, WriteTsv("sources.tsv", "'1.0",
+            "P	1	1	'00000000001	'64-17-5	Ethanol", "P	4	1	Company data", "D	6	1	Flammable liquids	Category 2",
+            "P	1	1	'00000000001	'64-17-5	Ethanol", "P	4	1	Supplier data", "D	6	1	Flammable liquids	Category 9"))
+        CollectionAssert.AreEqual({"64-17-5|Ethanol|Company data|" & Msg("I", "0022"), "64-17-5|Ethanol|Supplier data|" & Msg("W", "0200")}, Rows(cca007))
+        Assert.AreEqual(0, TestSupport.Query("SELECT * FROM BST_GHS_MST WHERE SYUTEN_CD = '2'").Rows.Count)
     End Sub
 
     <Test, Timeout(120000)>

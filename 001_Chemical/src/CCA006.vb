@@ -1636,14 +1636,14 @@ Public Class CCA006
                 End If
             End With
 
-            ' The flag is stored under the final bstNo, which is the key the save and list loops
-            ' read back.
-            _errFlgDic(chemicalDet.tsvBstInfo.bstNo) = errFlg
+            ' The flag is stored under the final bstNo and the source, the key the save and list
+            ' loops read back.
+            _errFlgDic(chemicalDet.tsvBstInfo.bstNo & chemicalDet.tsvBstInfo.syutenCd) = errFlg
 
         Next
 
         For Each chemicalData In setList
-            If _errFlgDic(chemicalData.tsvBstInfo.bstNo) = "OK" Then
+            If _errFlgDic(chemicalData.tsvBstInfo.bstNo & chemicalData.tsvBstInfo.syutenCd) = "OK" Then
                 ' bstCnt is the total number of substances in the file. A file over BST_IMPORT_MAX
                 ' therefore saves nothing at all, not just the excess, and every list row shows
                 ' W0057.
@@ -1658,7 +1658,7 @@ Public Class CCA006
         i = 0
         For Each chemicalDet In setList
             i += 1
-            cca007CrtDetail(chemicalDet.tsvBstInfo, _errFlgDic(chemicalDet.tsvBstInfo.bstNo), bstCnt, cca007Disp, ccaNormalNum, ccaErrorNum)
+            cca007CrtDetail(chemicalDet.tsvBstInfo, _errFlgDic(chemicalDet.tsvBstInfo.bstNo & chemicalDet.tsvBstInfo.syutenCd), bstCnt, cca007Disp, ccaNormalNum, ccaErrorNum)
         Next
 
         ' This is empty only when setList was empty, that is, when the file had no P-1-1 row.
